@@ -9,19 +9,19 @@ Imports SyreRa.Common.Data
 
 #Region "IReport"
 
-    Public ReadOnly Property IReport() As SyreRa.Common.Reports.IReport
+    Public ReadOnly Property IReport() As SyreRa.Common.Reports.IReport Implements SyreRa.Common.Reports.IUserReport.IReport
         Get
             Return Me
         End Get
     End Property
 
-    Public ReadOnly Property IReportEvent() As SyreRa.Common.Reports.IReportEvent
+    Public ReadOnly Property IReportEvent() As SyreRa.Common.Reports.IReportEvent Implements SyreRa.Common.Reports.IUserReport.IReportEvent
         Get
             Return Me
         End Get
     End Property
 
-    Public ReadOnly Property IUserReport() As SyreRa.Common.Reports.IUserReport
+    Public ReadOnly Property IUserReport() As SyreRa.Common.Reports.IUserReport Implements SyreRa.Common.Reports.IUserReport.IUserReport
         Get
             Return Me
         End Get
@@ -108,7 +108,7 @@ Imports SyreRa.Common.Data
         Execute(facilityId, -1)
     End Sub
 
-    Public Sub Execute(ByVal facilityId As Integer, ByVal eBatch As Integer)
+    Public Sub Execute(ByVal facilityId As Integer, ByVal eBatch As Integer) Implements SyreRa.Common.Reports.IUserReport.Execute
         With Parameters
             If Not Parameters Is Nothing Then
                 Dim sdParam As SyreRa.Common.Reports.DateParameter = Parameters.FindParameter("start_date")

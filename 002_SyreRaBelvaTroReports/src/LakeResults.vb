@@ -151,7 +151,7 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         Return p_reportInfo
     End Function
 
-    Public ReadOnly Property DataTable() As DataTable Implements Common.Reports.IUserReport.DataTable
+    Public ReadOnly Property DataTable() As DataTable Implements Common.Reports.IGridReport.DataTable
         Get
             Return m_results
         End Get

@@ -12,6 +12,8 @@ using SyreRa.Common.Data;
 using SyreRa.Common.Reports;
 using SyreRa.Common.Utilities;
 using SyreRa.Interfaces.Google;
+using File = SyreRa.Common.Utilities.File;
+using String = System.String;
 
 namespace SyreRa.Reports.Library._taldara
 {

@@ -272,7 +272,7 @@ namespace SyreRa.Reports.Library._taldara
                     DataView analyte_view = new DataView(data.Table);
                     // Doubling single quotes keeps analyte names containing apostrophes from
                     // breaking the filter expression.
-                    analyte_view.RowFilter = string.Format("analyte_name = '{0}'", analyte["analyte_name"].ToString().Replace("'", "''"));
+                    analyte_view.RowFilter = string.Format("analyte_name = '{0}' AND result_depth IS NOT NULL", analyte["analyte_name"].ToString().Replace("'", "''"));
                     if (analyte_view.Count == 0) { continue; }
 
                     analyte_view.Sort = "result_value";

@@ -10,6 +10,7 @@ using SyreRa.Common.Reports;
 using SyreRa.Common.Utilities;
 using SyreRa.Interfaces.Google;
 using GoogleChartSharp;
+using File = SyreRa.Common.Utilities.File;
 
 namespace SyreRa.Reports.Library._taldara
 {

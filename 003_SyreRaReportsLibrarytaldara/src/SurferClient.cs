@@ -548,12 +548,12 @@ namespace SyreRa.Reports.Library._taldara
                 sParam = Parameters.FindParameter("x_column").Value.ToString().ToLower();
                 switch (sParam)
                 {
-                    case "result_date": iso.xUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Date; iso.xCol = "result_date"; break;
+                    case "result_date": iso.xUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Time; iso.xCol = "result_date"; break;
                     // The result_depth choice reads the depth column of the query, not a column
                     // named result_depth.
-                    case "result_depth": iso.xUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Depth; iso.xCol = "depth"; break;
-                    case "stream_mile": iso.xUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Distance; iso.xCol = "stream_mile"; break;
-                    default: iso.xUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Date; iso.xCol = "result_date"; break;
+                    case "result_depth": iso.xUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Distance_Depth; iso.xCol = "depth"; break;
+                    case "stream_mile": iso.xUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Distance_StreamMile; iso.xCol = "stream_mile"; break;
+                    default: iso.xUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Time; iso.xCol = "result_date"; break;
                 }
                 #endregion
 
@@ -561,10 +561,10 @@ namespace SyreRa.Reports.Library._taldara
                 sParam = Parameters.FindParameter("y_column").Value.ToString().ToLower();
                 switch (sParam)
                 {
-                    case "result_date": iso.yUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Date; iso.yCol = "result_date"; break;
-                    case "result_depth": iso.yUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Depth; iso.yCol = "depth"; break;
-                    case "stream_mile": iso.yUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Distance; iso.yCol = "stream_mile"; break;
-                    default: iso.yUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Date; iso.yCol = "result_date"; break;
+                    case "result_date": iso.yUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Time; iso.yCol = "result_date"; break;
+                    case "result_depth": iso.yUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Distance_Depth; iso.yCol = "depth"; break;
+                    case "stream_mile": iso.yUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Distance_StreamMile; iso.yCol = "stream_mile"; break;
+                    default: iso.yUnit = SyreRa.BelvaTro.Reports.SurferServer.unitType.Time; iso.yCol = "result_date"; break;
                 }
                 #endregion
 
@@ -645,7 +645,7 @@ namespace SyreRa.Reports.Library._taldara
             // DataSet.
             string sLocs = fillMyLocs();
 
-            string analyte = Parameters.FindParameter("analyte").Value.ToString().Replace("'", "''");
+            string analyte = Parameters.FindParameter("result_analyte").Value.ToString().Replace("'", "''");
             // The casts assume both date parameters hold DateTime values. Otherwise they throw,
             // and the caller's catch reports it.
             string startDate = ((DateTime)Parameters.FindParameter("start_date").Value).ToShortDateString();

@@ -245,7 +245,7 @@ Public Class AutoUpdate
             Try
                 ' set path of config file to file.exe.config
                 Dim configFilePath As String = _
-                    Assembly.GetExecutingAssembly.CodeBase.Substring(8) & _
+                    Assembly.GetExecutingAssembly.Location & _
                         ".config"
 
                 ' send file to recycle bin
@@ -309,7 +309,7 @@ Public Class AutoUpdate
 
         ' set path of application config file to file.exe.config
         Dim configFilePath As String = _
-            Assembly.GetExecutingAssembly.CodeBase.Substring(8) & _
+            Assembly.GetExecutingAssembly.Location & _
                 ".config"
 
         ' only create new config file if it doesn't already exist
@@ -996,7 +996,7 @@ Public Class AutoUpdate
         Dim url As String
 
         ' Make the AutoBackup folder..."AutoBackup"
-        Dim baseDir As String = Path.GetDirectoryName(Assembly.GetExecutingAssembly.CodeBase.Substring(8))
+        Dim baseDir As String = Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location)
 
         Dim dstFolder As String = baseDir & "\AutoBackup\"
 

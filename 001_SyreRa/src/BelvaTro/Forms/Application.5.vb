@@ -233,13 +233,13 @@ Namespace BelvaTro.Forms
                 ' Objects created through reflection wrap constructor exceptions. An inner
                 ' LicenseException means an expired evaluation and opens the activation wizard
                 ' instead of an error message.
-                If Not tEx.InnerException Is Nothing AndAlso TypeOf tEx.InnerException Is LicenseException Then
-                    Dim x As LicenseException = DirectCast(tEx.InnerException, LicenseException)
+                If Not tEx.InnerException Is Nothing AndAlso TypeOf tEx.InnerException Is SyreRa.Registration.LicenseException Then
+                    Dim x As SyreRa.Registration.LicenseException = DirectCast(tEx.InnerException, SyreRa.Registration.LicenseException)
                     Evaluation.ShowEvaluation(x.License, Me, False)
                 Else
                     Message.Show(tEx)
                 End If
-            Catch x As LicenseException
+            Catch x As SyreRa.Registration.LicenseException
                 'This means we're using an evaluation and the product has expired. Display the activation wizard.
                 Evaluation.ShowEvaluation(x.License, Me, False)
 

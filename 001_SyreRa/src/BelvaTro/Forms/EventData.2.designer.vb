@@ -19,7 +19,7 @@ Partial Class EventData
     Friend WithEvents tabEventProfile As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
     Friend WithEvents tabProfileTable As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
     Friend WithEvents tabSampleTable As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
-    Friend WithEvents EventDataSet As SyreRa.BelvaTro.EventDataSet
+    Friend WithEvents EventDataSet As SyreRa.EventDataSet
     Friend WithEvents numAltitude As Infragistics.Win.UltraWinEditors.UltraNumericEditor
     Friend WithEvents lblAltitude As Infragistics.Win.Misc.UltraLabel
     Friend WithEvents txtLake As Infragistics.Win.UltraWinEditors.UltraTextEditor

@@ -19,7 +19,7 @@ Imports Infragistics.Win.UltraWinTabControl
 Imports Infragistics.Win.Misc
 Imports Infragistics.Shared
 Imports Steema.TeeChart.Styles
-Imports SyreRa.BelvaTro.Forms.EventDataSet
+Imports SyreRa.EventDataSet
 Imports System.Data
 
 #End Region

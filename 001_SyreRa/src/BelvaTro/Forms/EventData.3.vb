@@ -49,7 +49,7 @@ Partial Public Class EventData
             ' child rows.
             _Connection.Insert(Me.EventDataSet.dt_location_parameter, DataViewRowState.ModifiedCurrent, Nothing, Connection.UpdateModes.SaveParent Or Connection.UpdateModes.SaveChild)
         Catch ex As Exception
-            Message.Show(ex)
+            SyreRa.Common.Message.Show(ex)
         Finally
             Cursor.Current = Cursors.Default
         End Try
@@ -276,7 +276,7 @@ Partial Public Class EventData
             ' Drops the trailing ", ". With two items, for example, this gives "'a' => 'b', 'c' =>
             ' 'd'".
             If errorMessageDetails.Length > 2 Then errorMessageDetails.Remove(errorMessageDetails.Length - 2, 2)
-            Message.Show(String.Format("Results in Event,Profile, or Sample Table are do not match standard Analyte units.  You should add conversion factors to table 'rt_unit_conversion_factor'.  Please add the following conversion factors to table 'rt_unit_conversion_factor': {0}", errorMessageDetails.ToString), Message.Type.Warning, "Unable to Convert Result Units to Analyte Units", MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
+            SyreRa.Common.Message.Show(String.Format("Results in Event,Profile, or Sample Table are do not match standard Analyte units.  You should add conversion factors to table 'rt_unit_conversion_factor'.  Please add the following conversion factors to table 'rt_unit_conversion_factor': {0}", errorMessageDetails.ToString), SyreRa.Common.Message.Type.Warning, "Unable to Convert Result Units to Analyte Units", MessageBoxButtons.OK, MessageBoxDefaultButton.Button1)
         End If
 
         ' Handlers are attached only after filling, so loading the rows does not save each value
@@ -399,7 +399,7 @@ Partial Public Class EventData
             dr.EndEdit()
             _Connection.Save(CType(Me.EventDataSet.dt_basic_result, System.Data.DataTable), Nothing)
         Catch ex As Exception
-            Message.Show(ex)
+            SyreRa.Common.Message.Show(ex)
         Finally
             Cursor.Current = Cursors.Default
         End Try
@@ -537,7 +537,7 @@ Partial Public Class EventData
                 System.Diagnostics.Process.Start(FullName)
             End If
         Catch ex As Exception
-            Message.Show(ex.Message)
+            SyreRa.Common.Message.Show(ex.Message)
         Finally
             Cursor.Current = Cursors.Default
         End Try

@@ -31,10 +31,6 @@ Partial Public Class EventData
     '' 3/30/09
     ''
 
-    '' members used in TeeChart custom dimension 
-    '' positioning
-    Private Const AXIS_WIDTH As Single = 7.5
-    Private Const MARGIN_FACTOR As Single = 0.6
 
     Private Sub AddSeries(ByRef selectedItem As ValueListItem, whichTable As String, axisPosition As WhichAxis, Optional cacheFlag As Boolean = True)
 

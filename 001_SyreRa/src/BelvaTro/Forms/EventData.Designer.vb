@@ -215,7 +215,7 @@ Partial Class EventData
         Me._EventData_Toolbars_Dock_Area_Right = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea()
         Me._EventData_Toolbars_Dock_Area_Top = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea()
         Me._EventData_Toolbars_Dock_Area_Bottom = New Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea()
-        Me.EventDataSet = New SyreRa.BelvaTro.Forms.EventDataSet()
+        Me.EventDataSet = New SyreRa.EventDataSet()
         Me.gridEvent = New Infragistics.Win.UltraWinGrid.UltraGrid()
         Me.cboUnit = New Infragistics.Win.UltraWinGrid.UltraCombo()
         Me.cboElevUnit = New Infragistics.Win.UltraWinGrid.UltraCombo()
