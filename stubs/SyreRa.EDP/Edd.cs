@@ -23,7 +23,7 @@ namespace SyreRa.EDP
         public void SetStatus(EddErrors code, ErrorStatus status) { _status[code] = status; }
         public ErrorStatus GetStatus(EddErrors code) { return _status.TryGetValue(code, out var s) ? s : ErrorStatus.Error; }
 
-        public static List<EddErrors> Codes(DataRow row, DataColumn column)
+        internal static List<EddErrors> Codes(DataRow row, DataColumn column)
         {
             return row.GetColumnError(column).Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries).Select(c => (EddErrors)int.Parse(c)).ToList();
         }
@@ -76,7 +76,7 @@ namespace SyreRa.EDP
 
         public EddTable(string name) : base(name) { }
 
-        public EddFormatDefinition Definition { get { return DataSet as EddFormatDefinition; } }
+        private EddFormatDefinition Definition { get { return DataSet as EddFormatDefinition; } }
 
         public void InitializeLoad()
         {
@@ -90,7 +90,7 @@ namespace SyreRa.EDP
             _loadStart = Rows.Count;
         }
 
-        public bool IsComment(DataRow row)
+        private bool IsComment(DataRow row)
         {
             var marks = Definition.CommentIndicator ?? new string[0];
             return !row.IsNull(0) && marks.Any(m => row[0].ToString().StartsWith(m));
@@ -117,8 +117,8 @@ namespace SyreRa.EDP
         public EddLoadModes LoadMode { get; set; }
         public string[] CommentIndicator { get; set; }
         public EddPackage package { get; private set; }
-        public string Handler { get; private set; }
-        public string HandlerAssembly { get; private set; }
+        internal string Handler { get; private set; }
+        internal string HandlerAssembly { get; private set; }
 
         public EddFormatDefinition(string file, Connection connection)
         {

@@ -17,7 +17,7 @@ namespace SyreRa.EDP.Forms
         private readonly Connection _connection;
         private readonly ComboBox _formats = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 160 };
         private readonly ComboBox _tables = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 200 };
-        private readonly DataGridView _grid = new DataGridView { Dock = DockStyle.Fill, ReadOnly = true, ShowCellErrors = false, ShowRowErrors = false };
+        private readonly DataGridView _grid = new DataGridView { Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, ShowCellErrors = false, ShowRowErrors = false };
         private readonly Label _status = new Label { AutoSize = true, Padding = new Padding(0, 6, 0, 0) };
 
         public EddFormatDefinition Definition { get; private set; }
@@ -34,18 +34,15 @@ namespace SyreRa.EDP.Forms
             var bar = new FlowLayoutPanel { Dock = DockStyle.Top, Height = 32 };
             bar.Controls.AddRange(new Control[] { new Label { Text = "Format", AutoSize = true, Padding = new Padding(0, 6, 0, 0) }, _formats, open,
                 new Label { Text = "Table", AutoSize = true, Padding = new Padding(0, 6, 0, 0) }, _tables, _status });
-            _grid.Columns.Add("Errors", "Errors");
+            _grid.Columns[_grid.Columns.Add("Errors", "Errors")].Width = 420;
             Controls.Add(_grid);
             Controls.Add(bar);
             foreach (var file in Directory.GetFiles(Folder, "*.format.xml").OrderBy(f => f))
                 _formats.Items.Add(Path.GetFileName(file).Replace(".format.xml", ""));
             _formats.SelectedIndexChanged += (s, e) => { if (!Equals(_formats.SelectedItem, Definition?.DataSetName)) SelectFormat((string)_formats.SelectedItem); };
-            _tables.SelectedIndexChanged += (s, e) => _grid.DataSource = Definition.Tables[(string)_tables.SelectedItem];
-            _grid.DataBindingComplete += (s, e) => ShowErrors();
+            _tables.SelectedIndexChanged += (s, e) => ShowTable();
             open.Click += (s, e) => OpenClick();
         }
-
-        public string[] Formats { get { return _formats.Items.Cast<string>().ToArray(); } }
 
         public void SelectFormat(string name)
         {
@@ -56,6 +53,7 @@ namespace SyreRa.EDP.Forms
             var efd = Definition;
             Handler.AddDataHandlers(ref efd);
             _formats.SelectedItem = name;
+            _status.Text = "";
             _tables.Items.Clear();
             foreach (DataTable t in Definition.Tables) _tables.Items.Add(t.TableName);
             _tables.SelectedIndex = 0;
@@ -66,7 +64,7 @@ namespace SyreRa.EDP.Forms
             if (Handler == null) return;
             var dialog = new OpenFileDialog { Filter = "All Files (*.*)|*.*" };
             Handler.SetupOpenFileDialog(dialog, Definition.DataSetName);
-            if (dialog.ShowDialog(this) == DialogResult.OK) Load(dialog.FileName);
+            if (dialog.ShowDialog(this) == DialogResult.OK) OpenFile(dialog.FileName);
         }
 
         // What the dialog does, without the dialog: the handler sets up a FileChoice holding the
@@ -75,16 +73,16 @@ namespace SyreRa.EDP.Forms
         {
             if (activeTable != null) _tables.SelectedItem = activeTable;
             Handler.SetupOpenFileDialog(new FileChoice { FileNames = files }, Definition.DataSetName);
-            return Load(files[0]);
+            return OpenFile(files[0]);
         }
 
-        private bool Load(string file)
+        private bool OpenFile(string file)
         {
             var efd = Definition;
             bool ok = false;
             try { ok = Handler.Open(file, ref efd, (string)_tables.SelectedItem ?? ""); _status.Text = (ok ? "Loaded " : "Not loaded: ") + Path.GetFileName(file); }
             catch (Exception ex) { _status.Text = "Not loaded: " + ex.Message; }
-            ShowErrors();
+            ShowTable();
             return ok;
         }
 
@@ -92,12 +90,14 @@ namespace SyreRa.EDP.Forms
         {
             return string.Join("; ", from c in row.GetColumnsInError()
                                      from code in EddError.Codes(row, c)
-                                     where Handler.Err == null || Handler.Err.GetStatus(code) != EddError.ErrorStatus.Suppress
+                                     where Handler.Err.GetStatus(code) != EddError.ErrorStatus.Suppress
                                      select c.ColumnName + ": " + Handler.ErrorMessage(code));
         }
 
-        private void ShowErrors()
+        private void ShowTable()
         {
+            _grid.DataSource = null;
+            _grid.DataSource = Definition.Tables[(string)_tables.SelectedItem];
             foreach (DataGridViewRow r in _grid.Rows)
                 if (r.DataBoundItem is DataRowView v) r.Cells["Errors"].Value = RowErrors(v.Row);
         }

@@ -1,3 +1,5 @@
+Imports System.Collections.Generic
+Imports System.Data
 Imports System.Diagnostics
 Imports System.IO
 Imports SyreRa.Common
@@ -23,7 +25,8 @@ Public NotInheritable Class TestDatabase
             Dim setup As Process = Process.Start(New ProcessStartInfo("sh", String.Format("""{0}"" {1}", Path.Combine(folder, "db", "setup.sh"), Name)) With {.UseShellExecute = False})
             setup.WaitForExit()
             If setup.ExitCode <> 0 Then Throw New InvalidOperationException("db/setup.sh failed for " & Name)
-            AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf Drop
+            Drop(False)
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Drop(True)
             Dim signIn As New SyreRa.EQuIS.Login()
             If Not signIn.Connect(New Connection(Settings.DatabaseServer, Settings.DatabasePort, Settings.DatabaseUser, Settings.DatabasePassword, Name), Name) Then
                 Throw New InvalidOperationException("Can't sign in to " & Name)
@@ -54,9 +57,22 @@ Public NotInheritable Class TestDatabase
         cmd.Dispose()
     End Sub
 
-    Private Shared Sub Drop(sender As Object, e As EventArgs)
+    ''' <summary>Drops the test databases of runs that ended without dropping theirs, and this run's
+    ''' own one when own is True.</summary>
+    Private Shared Sub Drop(own As Boolean)
         Dim admin As New Connection(Settings.DatabaseServer, Settings.DatabasePort, Settings.DatabaseUser, Settings.DatabasePassword, "postgres")
-        admin.ExecuteScalar(String.Format("DROP DATABASE IF EXISTS ""{0}"" WITH (FORCE)", Name))
+        Dim ds As New DataSet()
+        admin.Fill(ds, "db", "SELECT datname FROM pg_database WHERE datname LIKE 'limno\_test\_%'")
+        For Each row As DataRow In ds.Tables("db").Rows
+            Dim database As String = CStr(row(0))
+            Dim running As Boolean = True
+            Try
+                running = Process.GetProcessById(CInt(database.Substring(11))) IsNot Nothing
+            Catch
+                running = False
+            End Try
+            If If(database = Name, own, Not running) Then admin.ExecuteScalar(String.Format("DROP DATABASE IF EXISTS ""{0}"" WITH (FORCE)", database))
+        Next
         admin.Close()
     End Sub
 

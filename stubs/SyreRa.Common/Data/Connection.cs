@@ -27,7 +27,7 @@ namespace SyreRa.Common.Data
         public enum FillModes { All, Lookup, Reference, Report }
 
         [Flags]
-        public enum UpdateModes { None = 0, SaveParent = 1, SaveChild = 2 }
+        public enum UpdateModes { SaveParent = 1, SaveChild = 2 }
 
         public enum Ids { Facility }
 
@@ -62,9 +62,9 @@ namespace SyreRa.Common.Data
         }
 
         public string Server { get; private set; }
-        public int Port { get; private set; }
+        private int Port { get; set; }
         public string User { get; private set; }
-        public string Password { get; private set; }
+        private string Password { get; set; }
         public string Database { get; private set; }
         public SecurityModes SecurityMode { get { return SecurityModes.Edit; } }
 
