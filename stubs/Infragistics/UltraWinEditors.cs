@@ -54,7 +54,15 @@ namespace Infragistics.Win.UltraWinEditors
             get => decimal.TryParse(Text, out var d)
                 ? Convert.ChangeType(d, NumericType == NumericType.Double ? typeof(double) : NumericType == NumericType.Decimal ? typeof(decimal) : typeof(int))
                 : Nullable ? DBNull.Value : (object)0;
-            set => Text = value is DBNull ? "" : Convert.ToString(value);
+            set
+            {
+                Text = value is DBNull ? "" : Convert.ToString(value);
+                // A value set by code reaches the row when the caller ends the edit (.NET's EndCurrentEdit reads the
+                // controls, Mono's does not), so it is written here; a value the binding brought is in the row already.
+                foreach (Binding b in DataBindings)
+                    if (b.BindingManagerBase?.Count > 0 && Convert.ToString(b.BindingManagerBase.GetItemProperties().Find(b.BindingMemberInfo.BindingField, true)?.GetValue(b.BindingManagerBase.Current)) != Text)
+                        b.WriteValue();
+            }
         }
 
         void ISupportInitialize.BeginInit() { }

@@ -435,7 +435,7 @@ Namespace BelvaTro.Forms
                 "from dt_measure_datum where facility_id = @facility_id and " & _
                 "(@sys_loc_code is null or sys_loc_code = @sys_loc_code) and start_date between @start_date and @end_date order by start_date asc")
             cmd.Parameters.Add(_Connection.CreateDataParameter("@facility_id", facilityId))
-            cmd.Parameters.Add(_Connection.CreateDataParameter("@sys_loc_code", sysLocCode))
+            cmd.Parameters.Add(_Connection.CreateDataParameter("@sys_loc_code", sysLocCode, DbType.String))
             cmd.Parameters.Add(_Connection.CreateDataParameter("@start_date", d1))
             ' For year node 2021 the range is 2021-01-01 00:00 through 2022-01-01 00:00, and SQL
             ' BETWEEN includes both ends.

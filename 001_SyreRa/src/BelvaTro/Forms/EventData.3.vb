@@ -204,8 +204,8 @@ Partial Public Class EventData
                 ' NaNs as equal. NaN here marks a value that could not be converted.
                 If Not new_Value.Equals(Double.NaN) Then
                     drProfileView(rowView.cas_rn) = new_Value
-                    ' Convert the result_unit to the new_unit
-                    If Not result_unit.Trim.ToLower.Equals(col_unit.Trim.ToLower) Then rowView.result_unit = col_unit
+                    ' Convert the result value and unit to the new_unit
+                    If Not result_unit.Trim.ToLower.Equals(col_unit.Trim.ToLower) Then rowView.result_unit = col_unit : rowView.result_value = CStr(new_Value)
                 Else
                     converError = True
                     ' Each pair is listed once, for example "'mg/l' => 'ug/l'". Its cell stays
@@ -242,8 +242,8 @@ Partial Public Class EventData
 
                 If Not new_Value.Equals(Double.NaN) Then
                     drSampleView(rowView.cas_rn) = new_Value
-                    ' Convert the result_unit to the new_unit
-                    If Not result_unit.Trim.ToLower.Equals(col_unit.Trim.ToLower) Then rowView.result_unit = col_unit
+                    ' Convert the result value and unit to the new_unit
+                    If Not result_unit.Trim.ToLower.Equals(col_unit.Trim.ToLower) Then rowView.result_unit = col_unit : rowView.result_value = CStr(new_Value)
                 Else
                     converError = True
                     Dim converErrorItem As String = String.Format("'{0}' => '{1}'", result_unit, col_unit)
@@ -397,6 +397,8 @@ Partial Public Class EventData
             If Not String.IsNullOrEmpty(reportable_yn) Then dr.reportable_yn = reportable_yn
 
             dr.EndEdit()
+            ' A value typed where no result was joins the results; only analyte columns (Single) hold results.
+            If dr.RowState = DataRowState.Detached AndAlso e.Column.DataType Is GetType(Single) Then Me.EventDataSet.dt_basic_result.Adddt_basic_resultRow(dr)
             _Connection.Save(CType(Me.EventDataSet.dt_basic_result, System.Data.DataTable), Nothing)
         Catch ex As Exception
             SyreRa.Common.Message.Show(ex)

@@ -209,10 +209,10 @@ Namespace BelvaTro.Forms
 
         ''' <summary>
         ''' Inside an MDI parent the form is hidden instead of closed, so the same instance can be
-        ''' shown again; without a parent it closes normally.
+        ''' shown again; without a parent, or when the parent closes, it closes normally.
         ''' </summary>
         Private Sub EventData_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-            If Not Me.MdiParent Is Nothing Then
+            If Not Me.MdiParent Is Nothing AndAlso e.CloseReason <> CloseReason.MdiFormClosing Then
                 e.Cancel = True
                 Me.Hide()
             Else

@@ -61,7 +61,7 @@ Namespace BelvaTro.Forms
 #Region "Properties"
 #End Region
 
-        Private DOCalc As DOCalculator
+        Private DOCalc As New DOCalculator
 
         ''' <summary>
         ''' With Just My Code enabled, the debugger steps over this method instead of stopping
