@@ -34,7 +34,8 @@ namespace Infragistics.Win.UltraWinTabbedMdi
         {
             if (!Form.IsDisposed) Form.Close();
         }
-        public void Dispose() => manager.Remove(this);
+        // The tab stays listed while its form is open; it goes when the form is disposed.
+        public void Dispose() { }
     }
 
     public partial class MdiTabsCollection : KeyedList<MdiTab>

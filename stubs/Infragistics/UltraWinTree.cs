@@ -99,6 +99,8 @@ namespace Infragistics.Win.UltraWinTree
     public partial class UltraTree : Control, ISupportInitialize
     {
         readonly TreeView view = new TreeView { Dock = DockStyle.Fill, HideSelection = false };
+        // Kept here as well, as the TreeView forgets its selection once its window is gone (a closed dialog).
+        UltraTreeNode active;
 
         public UltraTree()
         {
@@ -111,14 +113,26 @@ namespace Infragistics.Win.UltraWinTree
                 e.Cancel = args.Cancel;
                 if (!args.Cancel) node.Sync(true);
             };
-            view.AfterSelect += (s, e) => AfterActivate?.Invoke(this, new NodeEventArgs((UltraTreeNode)e.Node.Tag));
+            view.AfterSelect += (s, e) =>
+            {
+                active = (UltraTreeNode)e.Node.Tag;
+                AfterActivate?.Invoke(this, new NodeEventArgs(active));
+            };
             Controls.Add(view);
         }
 
         public event EventHandler<CancelableNodeEventArgs> BeforeExpand;
         public event EventHandler<NodeEventArgs> AfterActivate;
         public TreeNodesCollection Nodes { get; }
-        public UltraTreeNode ActiveNode { get => (UltraTreeNode)view.SelectedNode?.Tag; set => view.SelectedNode = value?.Node; }
+        public UltraTreeNode ActiveNode
+        {
+            get => view.IsHandleCreated ? (UltraTreeNode)view.SelectedNode?.Tag : active;
+            set
+            {
+                active = value;
+                view.SelectedNode = value?.Node;
+            }
+        }
         public List<UltraTreeNode> SelectedNodes => ActiveNode == null ? new List<UltraTreeNode>() : new List<UltraTreeNode> { ActiveNode };
         public ImageList ImageList { get; set; }
         public Color ImageTransparentColor { get; set; }

@@ -11,6 +11,7 @@ namespace SyreRa.Common
         public TrendAnalysis(Connection connection)
         {
             Text = "Trend Analysis";
+            ShowInTaskbar = false;
             Controls.Add(new Label { Dock = DockStyle.Fill, Text = "Trend analysis is not part of this build." });
         }
     }

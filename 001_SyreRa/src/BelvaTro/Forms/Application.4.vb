@@ -155,7 +155,6 @@ Namespace BelvaTro.Forms
                         ds.Tables(j).Columns(i).ColumnMapping = System.Data.MappingType.Attribute
                     Next
                 Next
-                ds.Tables.RemoveAt(0)
                 ' The schema is embedded so the column types can be read back from the file.
                 ds.WriteXml(FilePath, XmlWriteMode.WriteSchema)
                 ds.Dispose()
@@ -214,7 +213,7 @@ Namespace BelvaTro.Forms
                         Cursor.Current = Cursors.WaitCursor
 
                         If _Workspace IsNot Nothing Then
-                            For Each f As SyreRa.Common.Forms.Form In Me.MdiChildren
+                            For Each f As System.Windows.Forms.Form In Me.MdiChildren
                                 If TypeOf f Is SyreRa.Reports.ReportGrid Then
                                     Dim rg As SyreRa.Reports.ReportGrid = CType(f, SyreRa.Reports.ReportGrid)
                                     ' The prefix is upper-cased before matching, so grid captions

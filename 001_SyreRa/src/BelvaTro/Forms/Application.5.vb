@@ -263,7 +263,7 @@ Namespace BelvaTro.Forms
                 frm.Name = frm.Text
             End If
 
-            frm.Name = GetNewWorkspaceItemName(frm.Name)
+            If Not _Workspace.Tables.Contains(frm.Name) Then frm.Name = GetNewWorkspaceItemName(frm.Name)
             frm.Text = GetNewWorkspaceItemText(frm.Text)
 
 

@@ -281,6 +281,11 @@ Partial Public Class Application
         Dim DockAreaPane2 As Infragistics.Win.UltraWinDock.DockAreaPane = New Infragistics.Win.UltraWinDock.DockAreaPane(Infragistics.Win.UltraWinDock.DockedLocation.DockedLeft, New System.Guid("5c973131-5ec0-471a-91c1-e6b17622bf3f"))
         Dim DockableControlPane1 As Infragistics.Win.UltraWinDock.DockableControlPane = New Infragistics.Win.UltraWinDock.DockableControlPane(New System.Guid("7b11a577-647a-4487-8ff6-172b698f6ef6"), System.Guid.Empty, -1, New System.Guid("5c973131-5ec0-471a-91c1-e6b17622bf3f"), -1)
         Dim Appearance86 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
+        Dim UltraToolbar1 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("Main")
+        Dim UltraToolbar2 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("Standard")
+        Dim UltraToolbar3 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("Workspace")
+        Dim UltraToolbar4 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("Limnology")
+        Dim UltraToolbar5 As Infragistics.Win.UltraWinToolbars.UltraToolbar = New Infragistics.Win.UltraWinToolbars.UltraToolbar("Geology")
         Me.WorkspacePanel = New System.Windows.Forms.Panel
         Me.WorkspaceExplorer = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
         Me.imgToolbar = New System.Windows.Forms.ImageList(Me.components)
@@ -1228,6 +1233,16 @@ Partial Public Class Application
         resources.ApplyResources(tlLakeResults.SharedPropsInternal, "ButtonTool31.SharedPropsInternal")
         tlLakeResults.ForceApplyResources = "SharedPropsInternal"
         Me.toolbarManager.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {tlAppFile, tlAppExit, tlAppAbout, tlLogin, tlNewDatabase, tlOpenDatabase, tlConfigTree, tlConfigureConnections, tlConfigureUsers, viewMenu, tools, tlMigrate, toolbars, tlLimnoIsopleth, tlVerticalProfile, tlInterfaces, tlLogPlot, tlRockWorks, tlGMS, tlExportReferenceValues, tlMRUWorkspace, tlFileOpen, tlOpenDataset, tlConfigureCurrentDB, tlPreferences, tlDataTables, tlViews, tlReferenceTables, tlRegister, tlAppHelp, lvlSave, tlSaveWorkspace, tlMRUList, lvlImport, tlImport, tlEQuIS3Database, lvlExport, tlEdit, tlEDDGroups, tlWorkspaces, tlLimnology, tlMain, tlStandard, tlLithoEditor, tlGeology, tlActionLevels, tlConfigureForms, tlDumpStat, tlReports, lvlFavorites, tlDatabaseReports, tlEVSTransport, tlArcMap, tlArcScene, tlGINT, tlExpressProgram, tlGWVStat, tlCarStat, tlFiles, tlADR, tlWinLoG, tlSPM, tlAquaChem, tlEnviroInsite, tlImportBelvaTro, tlImportHydrolab, tlImportLicor, tlImportRussGrab, tlLimnoEvent, tlBurns, tlSampleList, tlAnnual, tlTrendAnalysis, tlMonthly, tlHVOD, tlGoogleEarthIsopleth, tlCarlson, tlIsopleth, tlExcelIsopleth, tlLakeResults})
+        UltraToolbar1.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.PopupMenuTool("File"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("Edit"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("View"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("Tools")})
+        UltraToolbar1.Visible = False
+        UltraToolbar2.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.ButtonTool("Login"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("File.Open"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("Save"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("View")})
+        UltraToolbar3.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.ButtonTool("Data Tables"), New Infragistics.Win.UltraWinToolbars.ButtonTool("Reference Tables"), New Infragistics.Win.UltraWinToolbars.ButtonTool("Views"), New Infragistics.Win.UltraWinToolbars.ButtonTool("Reports"), New Infragistics.Win.UltraWinToolbars.ButtonTool("Workspace.Forms"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("Favorites")})
+        UltraToolbar3.Visible = False
+        UltraToolbar4.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.ButtonTool("Limno.EventData"), New Infragistics.Win.UltraWinToolbars.ButtonTool("Limno.Isopleth"), New Infragistics.Win.UltraWinToolbars.ButtonTool("Limno.Vertical Profile"), New Infragistics.Win.UltraWinToolbars.ButtonTool("Trend.Analysis")})
+        UltraToolbar4.Visible = False
+        UltraToolbar5.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.ButtonTool("Geology.Lithology")})
+        UltraToolbar5.Visible = False
+        Me.toolbarManager.Toolbars.AddRange(New Infragistics.Win.UltraWinToolbars.UltraToolbar() {UltraToolbar1, UltraToolbar2, UltraToolbar3, UltraToolbar4, UltraToolbar5})
         '
         'imgToolbarLarge
         '
