@@ -52,6 +52,8 @@ Public Class Start
             End If
 
             _App.Start()
+            ' The window is released here, on the UI thread, so it is not left to the finalizer.
+            _App.Dispose()
 
         Catch ex As Exception
             SyreRa.Common.Message.Show(ex)
