@@ -19,7 +19,7 @@ Public Class EventDataTests
 
     Public Sub New()
         If Not _Made Then
-            TestDatabase.Insert("dt_facility", "facility_id", Lake, "facility_code", "LAKE51", "elev_unit", "m", "z_max", 300.0F, "start_of_summer", "06-01")
+            TestDatabase.Insert("dt_facility", "facility_id", Lake, "facility_code", "LAKE51", "elev_unit", "m", "z_max", 300.0F, "start_of_summer", "05-15")
             Row("dt_location", "ST1") : Row("dt_location", "ST2")
             Row("dt_measure_datum", "ST1", "start_date", #6/15/2023#, "epi_thermo", 2.0F, "thermo_hypo", 4.0F, "secchi_depth", 1.5F, "total_depth", 6.0F)
             Row("dt_measure_datum", "ST1", "start_date", #8/10/2023#)
@@ -161,12 +161,15 @@ Public Class EventDataTests
     Public Sub EditedFacilityAndEventFields_AreSaved()
         OpenForm()
         Activate("Stations ...", "ST1", "2023", "Aug-10")
+        Dim month As UltraWinEditors.UltraComboEditor = CType(Member("cboMonth"), UltraWinEditors.UltraComboEditor)
+        Dim day As UltraWinEditors.UltraComboEditor = CType(Member("cboDay"), UltraWinEditors.UltraComboEditor)
+        Assert.Equal({5, 15}, {CInt(month.Value), CInt(day.Value)})
 
         Assert.Empty(Answering(Nothing, Sub()
                                             CType(Member("numAltitude"), Control).Text = "320"
                                             Raise(Member("numAltitude"), "OnLeave")
-                                            CType(Member("cboMonth"), UltraWinEditors.UltraComboEditor).Value = 7
-                                            Raise(GetField(Member("cboMonth"), "box"), "OnDropDownClosed")
+                                            month.Value = 6
+                                            Raise(GetField(month, "box"), "OnDropDownClosed")
                                             CType(Member("cboElevUnit"), UltraCombo).Value = "ft"
                                             Raise(GetField(Member("cboElevUnit"), "box"), "OnDropDownClosed")
                                             Raise(Member("chkIsothermal"), "OnClick")
@@ -175,7 +178,10 @@ Public Class EventDataTests
                                         End Sub))
 
         Dim facility As String = "SELECT z_max || ' ' || start_of_summer || ' ' || elev_unit FROM dt_facility WHERE facility_id = " & Lake
-        Assert.Equal("320 07-01 ft", Scalar(facility))
+        Assert.Equal("320 06-15 ft", Scalar(facility))
+        day.Value = 20
+        Assert.Empty(Answering(Nothing, Sub() Raise(GetField(day, "box"), "OnDropDownClosed")))
+        Assert.Equal("320 06-20 ft", Scalar(facility))
         CType(Member("cboElevUnit"), UltraCombo).Value = "m"
         Assert.Empty(Answering(Nothing, Sub() Raise(GetField(Member("cboElevUnit"), "box"), "OnDropDownClosed")))
         Assert.EndsWith(" m", CStr(Scalar(facility)))

@@ -106,6 +106,11 @@ Namespace BelvaTro.Forms
             _Connection.Fill(EventDataSet, EventDataSet.rt_mth_anl_group_member.TableName, "SELECT gm.method_analyte_group_code, gm.display_order, gm.cas_rn, COALESCE(gm.chemical_name,a.chemical_name,gm.cas_rn) AS chemical_name, COALESCE(ad.standard_unit,gm.default_units) AS default_units, gm.status_flag FROM rt_mth_anl_group_member gm INNER JOIN rt_analyte a ON gm.cas_rn = a.cas_rn LEFT OUTER JOIN rt_analyte_detail ad ON a.cas_rn = ad.cas_rn WHERE gm.status_flag = 'A' AND gm.method_analyte_group_code IN (SELECT method_analyte_group_code FROM rt_mth_anl_group WHERE (UPPER(method_analyte_group_code) LIKE '%SAMPLE%' OR UPPER(method_analyte_group_code) LIKE '%PROFILE%'))")
 
             '---- fill all other tables ----
+            ' cboDay gets its days before dt_facility is filled, so the stored day finds its item
+            ' and cboMonth_ValueChanged keeps it.
+            For d As Integer = 1 To 31
+                Me.cboDay.Items.Add(d, d.ToString("00"))
+            Next
             _Connection.Fill(EventDataSet, EventDataSet.dt_facility.TableName, Connection.FillModes.All)
             ' Only stations of the connection's facility are loaded, in code order, which is the
             ' order of the tree's location branch.
