@@ -134,6 +134,7 @@ namespace SyreRa.EDP
                 foreach (var name in List(t, "Columns"))
                 {
                     var c = table.Columns.Add(name, typeof(string));
+                    c.DefaultValue = ""; // a field a handler leaves unset in a row it adds is empty text
                     if (widths.Length > 0) c.ExtendedProperties["Width"] = int.Parse(widths[c.Ordinal]);
                 }
                 foreach (var name in List(t, "Required")) table.Columns[name].ExtendedProperties["Required"] = true;

@@ -1,7 +1,8 @@
 // Stands in for the data processor's file loaders. Each line, sheet row or record becomes a row
 // of a format table; text and sheet fields go to the columns by position, XML and Access records
-// by column name; a blank field is null. Every added row is checked (EddTable.Check). A file that
-// can't be read gives false.
+// by column name. A blank field of a text file is empty text, as the handlers of text formats
+// read it; a blank field of the other files, and a field a line or record lacks, is null. Every
+// added row is checked (EddTable.Check). A file that can't be read gives false.
 using System;
 using System.Collections.Generic;
 using System.Data;
@@ -15,10 +16,11 @@ namespace SyreRa.EDP.IO
 {
     internal static class TableRows
     {
-        public static void Add(DataTable table, IList<object> fields)
+        public static void Add(DataTable table, IList<object> fields, bool blankIsText = false)
         {
             var row = table.NewRow();
-            for (int i = 0; i < fields.Count && i < table.Columns.Count; i++) row[i] = fields[i] == null || "".Equals(fields[i]) ? DBNull.Value : fields[i];
+            for (int i = 0; i < table.Columns.Count; i++)
+                row[i] = i >= fields.Count || fields[i] == null || ("".Equals(fields[i]) && !blankIsText) ? DBNull.Value : fields[i];
             table.Rows.Add(row);
             (table as EddTable)?.Check(row);
         }
@@ -40,7 +42,7 @@ namespace SyreRa.EDP.IO
 
         internal static void LoadLines(IEnumerable<string> lines, DataTable table, char delimiter, char qualifier)
         {
-            foreach (var line in lines.Where(l => l.Trim().Length > 0)) TableRows.Add(table, Split(line, delimiter, qualifier));
+            foreach (var line in lines.Where(l => l.Trim().Length > 0)) TableRows.Add(table, Split(line, delimiter, qualifier), true);
         }
 
         // A qualified field may hold the delimiter; a doubled qualifier inside it is one character.

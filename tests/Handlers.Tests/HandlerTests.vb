@@ -10,7 +10,7 @@ Public Class HandlerTests
             HydrolabFile("a.csv", "Reservoir: Lake_Skinner / Station_A", "Date and Time:050612 103000 E:1382.5/3.2/18.4",
                          "050612,103000,18.5,7.9,512,0.2,330,8.1,95,2.1,3.3,210,0.5,800,12.1,12.0"),
             HydrolabFile("b.csv", "Reservoir: Diamond_Valley / Station_B", "Date and Time:050712 091500 E:1700.2/4.1/17.0",
-                         "050712,091500,17.5,8.0,480,0.2,300,8.4,96,1.5,2.2,220,0.5,900,12.0,11.9"))
+                         "050712,091500,17.5,8.0,480,0.2,300,8.4,96,,2.2,220,0.5,900,12.0,11.9"))
         Dim efd = p.Definition
         Dim data As DataRow() = efd.Tables("Hydrolab").Select("Temp IN ('18.5', '17.5')", "Temp DESC")
         Assert.Equal({"Station_A|Lake_Skinner", "Station_B|Diamond_Valley"}, data.Select(Function(r) r("Station") & "|" & r("Reservoir")))
@@ -23,6 +23,9 @@ Public Class HandlerTests
         efd.Tables("Station_Parameter").Rows.Add("Station_A", "1400", "1382")
         Assert.Equal(18.0F, h.GetReservoirBottom(rowA, Target(p, "dt_basic_result")))
         Assert.True(h.conditional_dt_basic_result_ph(rowA))
+        ' A blank reading and the readings of the Inlet rows the handler adds give no result.
+        Dim inlet As DataRow = efd.Tables("Hydrolab").Select("Station = 'Inlet'")(0)
+        Assert.Equal({False, False, True}, {h.conditional_dt_basic_result_turbidity(data(1)), h.conditional_dt_basic_result_ph(inlet), h.conditional_dt_basic_result_temp(inlet)})
     End Sub
 
     <Fact>
