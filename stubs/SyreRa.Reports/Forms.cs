@@ -112,7 +112,7 @@ namespace SyreRa.Reports.Forms
             {
                 Cursor.Current = Cursors.WaitCursor;
                 report.Execute(connection.FacilityId);
-                if (report.Output != null && report.Output.Stream != null)
+                if (report.Output != null && report.Output.Stream != null && !string.IsNullOrEmpty(report.Output.Name))
                 {
                     OutputFileName = Path.Combine(Settings.GetLocalWorkingFolder(connection), report.Output.Name);
                     File.WriteAllBytes(OutputFileName, report.Output.Stream.ToArray());
