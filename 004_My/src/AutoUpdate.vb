@@ -432,7 +432,7 @@ Public Class AutoUpdate
             .FileName = GetExecutableName()
             .Filter = "Executable Files (*.exe)|*.exe"
             .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Return Nothing
         End With
 
         Return Path.GetDirectoryName(fd.FileName) + "\"

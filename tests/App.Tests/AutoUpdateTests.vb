@@ -68,4 +68,19 @@ Public Class AutoUpdateTests
         Assert.True(DateTime.Parse(config.SelectSingleNode("//appSettings/add[@key='lastUpdate']/@value").Value) >= started)
     End Sub
 
+    <Fact>
+    Public Sub Main_DownloadModeCancelWritesNothing()
+        File.WriteAllText(Path.Combine(_Served, "cancel.txt"), "served")
+        Dim field As FieldInfo = GetType(AutoUpdate).GetField("baseDirectory", BindingFlags.NonPublic Or BindingFlags.Static)
+        Dim start As Object = field.GetValue(Nothing)
+        field.SetValue(Nothing, _Remote)
+        Try
+            Dim seen As List(Of String) = App.Tests.MainWindowHarness.Answering(Nothing, Sub() AutoUpdate.Main())
+
+            Assert.Equal(New String() {"Choose the folder to download the program to"}, seen)
+        Finally
+            field.SetValue(Nothing, start)
+        End Try
+    End Sub
+
 End Class
