@@ -216,13 +216,16 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Close_WithConfirmBeforeExiting_KeepsWindowAndLicence()
+    Public Sub Close_WithConfirmBeforeExiting_AsksAndClosesOnlyOnYes()
         Dim options As SyreRa.EQuIS.Forms.Options = SyreRa.EQuIS.Forms.Options.Current
         options.ConfirmBeforeExiting = True
         Try
-            _Window.Close()
+            Assert.Equal(Resource("Confirm_Exit"), Answering(Sub(f) f.DialogResult = DialogResult.No, Sub() _Window.Close()).Single())
             Assert.True(_Window.Visible)
             Assert.NotNull(GetField(_Window, "_License"))
+            Answering(Sub(f) f.DialogResult = DialogResult.Yes, Sub() _Window.Close())
+            Assert.False(_Window.Visible)
+            Assert.Null(GetField(_Window, "_License"))
         Finally
             options.ConfirmBeforeExiting = False
         End Try

@@ -150,9 +150,11 @@ Namespace BelvaTro
             Private Sub Application_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
                 Try
-                    ' A close from Application.Exit always goes ahead. Any other close is
-                    ' cancelled while ConfirmBeforeExiting is on, and the licence is kept.
-                    If Not e.CloseReason = CloseReason.ApplicationExitCall AndAlso Options.Current.ConfirmBeforeExiting Then
+                    ' A close from Application.Exit always goes ahead. While ConfirmBeforeExiting
+                    ' is on, any other close asks first; unless the user answers Yes it is
+                    ' cancelled and the licence is kept.
+                    If Not e.CloseReason = CloseReason.ApplicationExitCall AndAlso Options.Current.ConfirmBeforeExiting AndAlso _
+                        Message.Show(My.BelvaTro.Resources.Resources.Confirm_Exit, Message.Type.Information, , MessageBoxButtons.YesNo, MessageBoxDefaultButton.Button1) <> DialogResult.Yes Then
                         e.Cancel = True
                     Else
                         If _License IsNot Nothing Then

@@ -21,7 +21,7 @@ namespace SyreRa.EQuIS.Forms
             get { return new Options(null, null); }
         }
 
-        [Category("Application"), DefaultValue(false), Description("When on, the main window closes only through the Exit command.")]
+        [Category("Application"), DefaultValue(false), Description("When on, closing the main window asks first; the Exit command closes at once.")]
         public bool ConfirmBeforeExiting
         {
             get { return Get("Options.ConfirmBeforeExiting", false); }

@@ -164,6 +164,12 @@ Namespace My.BelvaTro.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property Confirm_Exit() As String
+            Get
+                Return ResourceManager.GetString("Confirm_Exit", resourceCulture)
+            End Get
+        End Property
+
         Friend ReadOnly Property Connection_Enter_Valid_Host() As String
             Get
                 Return ResourceManager.GetString("Connection_Enter_Valid_Host", resourceCulture)
