@@ -231,4 +231,15 @@ Public Class MainWindowTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub DataTables_OpensTableLoadedWithADataview()
+        Invoke(_Window, "CreateWorkspace")
+        Dim parent As DataTable = Workspace().Tables.Add("dt_facility")
+        Dim child As DataTable = Workspace().Tables.Add("dt_location")
+        Workspace().Relations.Add("view", parent.Columns.Add("facility_id", GetType(Integer)), child.Columns.Add("facility_id", GetType(Integer)), False)
+
+        Assert.Empty(OpenItem(_Window, "Data Tables", "dt_location").Skip(1))
+        Assert.Single(CType(Grid("dt_location").Grid.DataSource, DataTable).Select("sys_loc_code = 'MW1'"))
+    End Sub
+
 End Class

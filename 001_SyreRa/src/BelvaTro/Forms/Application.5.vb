@@ -69,11 +69,12 @@ Namespace BelvaTro.Forms
 
                             Return
                         Else
-                            _Workspace.Tables.Add(_tableName)
+                            ' A table a dataview loaded is kept and opened as it is.
+                            If Not _Workspace.Tables.Contains(_tableName) Then _Workspace.Tables.Add(_tableName)
                             ' A caption is stored only when the display name differs from the
                             ' table name.
                             If Not String.Equals(_tableName, _displayName) Then _
-                                _Workspace.Tables(_tableName).ExtendedProperties.Add("Caption", _displayName)
+                                _Workspace.Tables(_tableName).ExtendedProperties("Caption") = _displayName
                         End If
 
                         ' Enum.Parse is case-sensitive, so reportInfo.ReportType in its original
@@ -97,7 +98,7 @@ Namespace BelvaTro.Forms
 
                         ' This must be stored before AddWorkspaceMdiForm, which reads it to choose
                         ' the explorer group.
-                        _Workspace.Tables(_tableName).ExtendedProperties.Add("FacilityName", _facilityName)
+                        _Workspace.Tables(_tableName).ExtendedProperties("FacilityName") = _facilityName
 
                         AddWorkspaceMdiForm(_frm)
 
