@@ -242,4 +242,27 @@ Public Class MainWindowTests
         Assert.Single(CType(Grid("dt_location").Grid.DataSource, DataTable).Select("sys_loc_code = 'MW1'"))
     End Sub
 
+    <Fact>
+    Public Sub Favorites_EachLoadsWithItsOwnObjectName()
+        Dim user As SyreRa.Common.CurrentUser = SyreRa.Common.CurrentUser.GetCurrentUser()
+        user.SetValue("Favorite_Total", "0")
+        Try
+            _Window.Close()
+            For Each favorite As String() In New String()() {New String() {"0", "lake_form", "Lake.Forms", "Lake.Forms.Entry"}, New String() {"1", "basic_results", "", ""}}
+                For Each value As String() In New String()() {New String() {"Key", favorite(1)}, New String() {"Caption", favorite(1)}, New String() {"ToolType", "ButtonTool"}, New String() {"Parent", "Favorites"},
+                                                               New String() {"Type", "proc"}, New String() {"Assembly", favorite(2)}, New String() {"ObjectName", favorite(3)}}
+                    user.SetValue("Favorite_" & value(0) & "_" & favorite(0), value(1))
+                Next
+            Next
+            user.SetValue("Favorite_Total", "2")
+            Dim window As MainWindow = Open()
+            Dim info As SyreRa.Common.Reports.ReportInfo = CType(window.toolbarManager.Tools("basic_results").SharedProps.Tag, SyreRa.Common.Reports.ReportInfo)
+            window.Close()
+
+            Assert.Equal("", info.AssemblyName & info.ObjectName)
+        Finally
+            user.SetValue("Favorite_Total", "0")
+        End Try
+    End Sub
+
 End Class

@@ -168,6 +168,7 @@ Namespace BelvaTro.Forms
                             Me.toolbarManager.Tools.Add(buttonTool)
                         End If
                         buttonTool.SharedProps.Caption = _CurrentUser.GetValue("Favorite_Caption_" & i)
+                        n = ""
                         If Not _CurrentUser.GetValue("Favorite_ObjectName_" & i) = Nothing Then
                             n = _CurrentUser.GetValue("Favorite_ObjectName_" & i)
                         End If
