@@ -265,4 +265,21 @@ Public Class MainWindowTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SwitchingDatabase_KeepsWorkspaceThatWasNotSaved()
+        OpenItem(_Window, "Data Tables", "dt_location")
+        Dim yes As Action(Of Form) = Sub(f) If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes
+        Dim options As SyreRa.EQuIS.Forms.Options = SyreRa.EQuIS.Forms.Options.Current
+
+        Assert.Equal(2, Answering(yes, Sub() Invoke(_Window, "LoginForm_Open", TestDatabase.Name, FacilityId)).Count)
+        Assert.True(Workspace().Tables.Contains("dt_location"))
+        options.ShowWorkspaceExplorer = False
+        Try
+            Answering(yes, Sub() Invoke(_Window, "LoginForm_Open", TestDatabase.Name, FacilityId))
+            Assert.True(Workspace().Tables.Contains("dt_location"))
+        Finally
+            options.ShowWorkspaceExplorer = True
+        End Try
+    End Sub
+
 End Class

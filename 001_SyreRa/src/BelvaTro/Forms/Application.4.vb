@@ -38,12 +38,13 @@ Namespace BelvaTro.Forms
                 If _Workspace IsNot Nothing AndAlso _Workspace.Tables.Count > 0 Then
                     Dim save As Boolean = Message.Show(My.BelvaTro.Resources.Resources.Save_Workspace, Message.Type.Information, , MessageBoxButtons.YesNo, MessageBoxDefaultButton.Button1) = DialogResult.Yes
                     If save Then
-                        SaveWorkspace()
+                        ' A save that wrote nothing keeps the workspace and the open database.
+                        If Not SaveWorkspace() Then Exit Sub
                         RemoveWorkspace()
                     End If
                 End If
-                ' This runs whether or not the user chose to save, so switching databases always
-                ' discards the current workspace.
+                ' This runs whether or not the user chose to save, so a switch that goes ahead
+                ' always discards the current workspace.
                 If _Workspace IsNot Nothing Then RemoveWorkspace()
 
                 _Database = _Login.Databases(database)
@@ -56,7 +57,7 @@ Namespace BelvaTro.Forms
                 _OpenDialog = Nothing
 
             Catch ex As Exception
-                _Log.Debug(ex.Message, ex)
+                Message.Show(ex)
             Finally
                 ' License check and status update run even when opening failed. The inner Try
                 ' keeps their errors from leaving the handler.
@@ -193,12 +194,12 @@ Namespace BelvaTro.Forms
             End Try
         End Sub
 
-        Private Sub SaveWorkspace()
+        Private Function SaveWorkspace() As Boolean
 
             Dim showExplorer As Boolean = Options.Current.ShowWorkspaceExplorer
-            ' With the workspace explorer hidden this returns without prompting, so callers that
-            ' go on to remove the workspace lose it unsaved.
-            If Not showExplorer Then Return
+            ' With the workspace explorer hidden this returns False without prompting, as it does
+            ' when the dialog is cancelled; True only once the workspace is written.
+            If Not showExplorer Then Return False
 
             Dim saveDialog As New System.Windows.Forms.SaveFileDialog
             Dim forceQuery As Integer = 0
@@ -247,6 +248,7 @@ Namespace BelvaTro.Forms
                                     Next
                                     _Workspace.WriteXml(.FileName, XmlWriteMode.IgnoreSchema)
                             End Select
+                            SaveWorkspace = True
                         End If
                         SaveMRUList(saveDialog.FileName)
                     End If
@@ -257,7 +259,7 @@ Namespace BelvaTro.Forms
                 ' This is in Finally, so the wait cursor is cleared even when writing fails.
                 Cursor.Current = Cursors.Default
             End Try
-        End Sub
+        End Function
 
         Public Function GetNewWorkspaceItemName(ByVal proposedName As String) As String
             Dim i As Integer = 1
