@@ -282,4 +282,14 @@ Public Class MainWindowTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ExplorerItem_OfAClosedGridIsDeleted()
+        OpenItem(_Window, "Data Tables", "dt_location")
+        Grid("dt_location").Close()
+
+        _Window.WorkspaceExplorer.Groups("Test Lake").Items("dt_location").Checked = True
+        Assert.Empty(Answering(Nothing, Sub() Invoke(_Window, "WorkspaceExplorer_KeyDown", _Window.WorkspaceExplorer, New KeyEventArgs(Keys.Delete))))
+        Assert.False(Workspace().Tables.Contains("dt_location"))
+    End Sub
+
 End Class

@@ -322,7 +322,7 @@ Namespace BelvaTro.Forms
             Try
                 ' A duplicate or empty name puts back the current text, so the rename becomes a
                 ' no-op.
-                If _Workspace.Tables.Contains(e.EditedText) Then
+                If Not e.EditedText.Equals(e.Item.Text) AndAlso _Workspace.Tables.Contains(e.EditedText) Then
                     Message.Show(My.BelvaTro.Resources.Resources.Table_Already_Exists, Message.Type.Exclamation)
                     e.EditedText = e.Item.Text
                 ElseIf e.EditedText.Length = 0 Then
@@ -342,7 +342,7 @@ Namespace BelvaTro.Forms
                     ' before its tab.
                     If .HiddenTabs.Exists(e.Item.Text) Then
                         tab = .HiddenTabs.Item(e.Item.Text)
-                    ElseIf .TabGroups(0).Tabs.Exists(e.Item.Text) Then
+                    ElseIf .TabGroups.Count > 0 AndAlso .TabGroups(0).Tabs.Exists(e.Item.Text) Then
                         tab = .TabGroups(0).Tabs.Item(e.Item.Text)
                     End If
                     If tab IsNot Nothing Then
