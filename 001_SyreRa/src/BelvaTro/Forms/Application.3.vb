@@ -358,6 +358,7 @@ Partial Public Class Application
 
         Dim frm As New SyreRa.Reports.Active.Designer(_Database.Connection, _OpenDialog.DatabaseObjects)
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 

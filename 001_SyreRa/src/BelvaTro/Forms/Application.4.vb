@@ -160,7 +160,8 @@ Namespace BelvaTro.Forms
                 ds.WriteXml(FilePath, XmlWriteMode.WriteSchema)
                 ds.Dispose()
             Catch ex As Exception
-                Message.Show(ex)
+                ' The caller shows the error instead of reporting the file as created.
+                Throw
             End Try
         End Sub
 
