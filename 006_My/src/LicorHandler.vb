@@ -21,6 +21,8 @@ Public Class LicorHandler
                     Dim vl As String = e.Row.Item(3).ToString
                     Dim qc As String = e.Row.Item(4).ToString
 
+                    ' The writes below stand or fall together: a failure cancels them all.
+                    e.Row.BeginEdit()
                     ' Depth carries across rows and files and restarts when the text before the
                     ' first space changes: rows A, A, A get 0.1, 1, 2.
                     If depth = 0.0 OrElse loc <> e.Row.Item(1).substring(0, e.Row.Item(1).indexof(" ")) Then
@@ -48,12 +50,13 @@ Public Class LicorHandler
 
                         e.Row.Item(0) = String.Format("#{0}", e.Row.Item(0))
                     End If
+                    e.Row.EndEdit()
                 End If
                 e.Row.ClearErrors()
             End If
 
         Catch ex As Exception
-
+            e.Row.CancelEdit()
         End Try
     End Sub
 
@@ -62,11 +65,11 @@ Public Class LicorHandler
         Try
             If targetRow.Table.Columns("result_date").ExtendedProperties.Contains("SMALLDATETIME") Then
                 ' For SMALLDATETIME, only the first five characters of Time (e.g. "13:45") are
-                ' kept. Date and Time are joined with no separator.
-                dt = DateTime.Parse(eddRow.Item("Date") & eddRow.Item("Time").ToString.Substring(0, 5), _
+                ' kept. Date and Time are joined with a space.
+                dt = DateTime.Parse(eddRow.Item("Date") & " " & eddRow.Item("Time").ToString.Substring(0, 5), _
                                     System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat)
             Else
-                dt = DateTime.Parse(eddRow.Item("Date") & eddRow.Item("Time"), _
+                dt = DateTime.Parse(eddRow.Item("Date") & " " & eddRow.Item("Time"), _
                                             System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat)
             End If
         Catch ex As Exception

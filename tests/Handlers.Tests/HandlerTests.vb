@@ -42,6 +42,18 @@ Public Class HandlerTests
     End Sub
 
     <Fact>
+    Public Sub Licor_RowWithoutRepStaysAsLoadedAndTimeWithoutLeadingSpaceParses()
+        Dim p As EddProcessor = Load("Licor", Nothing, MakeFile("l2.txt",
+            Join({"2012-06-13", "LAKE1", "5.5", "3.0", "1.0", "", "", "10:30:00"}, vbTab),
+            Join({"2012-06-13", "LAKE2 B", "900.5", "3.0", "1.0", "", "", "11:00:00"}, vbTab)))
+        Dim rows = p.Definition.Tables("Licor").Rows.Cast(Of DataRow)
+        Assert.Equal({"2012-06-13|LAKE1|5.5|3.0|1.0|", "2012-06-13|LAKE2| B|0.1|900.5|3.0"},
+                     rows.Select(Function(r) Join(r.ItemArray.Take(6).Select(Function(v) v.ToString).ToArray, "|")))
+        Dim h As LicorHandler = p.Handler
+        Assert.Equal(New Date(2012, 6, 13, 11, 0, 0), h.GetDateTime(rows(1), Target(p, "dt_basic_result")))
+    End Sub
+
+    <Fact>
     Public Sub RUSS_FileLoadsWithLocCodeAndSiteAndOneElevationRow()
         Dim fixedLine = Function(values As String(), widths As Integer()) String.Concat(values.Select(Function(v, i) v.PadRight(widths(i))))
         Dim w As Integer() = {11, 9, 8, 8, 8, 8, 8, 8, 8, 8, 8, 8, 8}
