@@ -98,8 +98,11 @@ Public Class LicorHandler
         Dim files As String() = Me._OpenDialog.FileNames
         Array.Reverse(files)
         For Each filestr In files
+            RemoveHandler Efd.Tables("Licor").RowChanged, AddressOf ProcessRows
             AddHandler Efd.Tables("Licor").RowChanged, AddressOf ProcessRows
             If Not SyreRa.EDP.IO.TextFile.LoadFile(filestr, Efd.Tables("Licor")) Then
+                Me._OpenDialog.Dispose()
+                Me._OpenDialog = Nothing
                 Return False
             End If
 
