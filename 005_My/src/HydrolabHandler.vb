@@ -182,8 +182,8 @@ Public Class HydrolabHandler
         ' Apostrophes are doubled so the station name stays inside the quoted filter value.
         Dim lFilter As String = String.Format("{0}='{1}'", "Station", eddRow("Station").ToString().Replace("'", "''"))
         Dim items() As DataRow = eddRow.Table.DataSet.Tables("Station_Parameter").Select(lFilter)
-        ' This assumes Station_Parameter has at least one row for the station.
-        If items(0)("Maximum_Surface_Elevation") Is DBNull.Value OrElse items(0)("Reservoir_Bottom") Is DBNull.Value Then
+        ' A station with no row in Station_Parameter gives no value.
+        If items.Length = 0 OrElse items(0)("Maximum_Surface_Elevation") Is DBNull.Value OrElse items(0)("Reservoir_Bottom") Is DBNull.Value Then
             Return DBNull.Value
         End If
         Dim elev, bot As Single

@@ -73,7 +73,7 @@ Public Class RUSSHandler
         Dim poolDataRows As DataRow() = eddRow.Table.DataSet.Tables("Station_Parameter").Select(findStr)
         Dim maximumSurfaceElevation As Single
         Dim reservoirBottom As Single
-        If poolDataRows(0)("Maximum_Surface_Elevation") Is DBNull.Value OrElse poolDataRows(0)("Reservoir_Bottom") Is DBNull.Value Then
+        If poolDataRows.Length = 0 OrElse poolDataRows(0)("Maximum_Surface_Elevation") Is DBNull.Value OrElse poolDataRows(0)("Reservoir_Bottom") Is DBNull.Value Then
             Return DBNull.Value
         Else
             maximumSurfaceElevation = poolDataRows(0)("Maximum_Surface_Elevation")
