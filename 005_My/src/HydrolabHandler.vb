@@ -46,6 +46,7 @@ Public Class HydrolabHandler
             ' as comments.
             Me._HeaderRows = 0
 
+            RemoveHandler Efd.Tables("Hydrolab").RowChanged, AddressOf HandleCommentRows
             AddHandler Efd.Tables("Hydrolab").RowChanged, AddressOf HandleCommentRows
             ' load values in the Hydrolab text file
             If Not TextFile.LoadFile(file, Efd.Tables("Hydrolab"), ","c, """"c) Then

@@ -148,6 +148,7 @@ Public Class RUSSHandler
 		For Each currentFile As String In FileArray
 			' Resetting the count per file makes each file's first four rows its header.
 			_HeaderRows = 0
+			RemoveHandler Efd.Tables("RUSS").RowChanged, AddressOf SetCommentRows
 			AddHandler Efd.Tables("RUSS").RowChanged, AddressOf SetCommentRows
 			If Not FixedFile.LoadFile(currentFile, CType(Efd.Tables("RUSS"), EddTable)) Then
 				Return False
