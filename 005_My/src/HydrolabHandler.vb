@@ -50,6 +50,8 @@ Public Class HydrolabHandler
             AddHandler Efd.Tables("Hydrolab").RowChanged, AddressOf HandleCommentRows
             ' load values in the Hydrolab text file
             If Not TextFile.LoadFile(file, Efd.Tables("Hydrolab"), ","c, """"c) Then
+                Me._OpenDialog.Dispose()
+                Me._OpenDialog = Nothing
                 Return False
             End If
 
