@@ -313,7 +313,7 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         End If
         Dim cas_rn_from_groups As New List(Of String)
         Dim cas_ds As DataTable = ds.Tables("cas_rn")
-        If Not IsNothing(cas_ds) Then
+        If Not IsNothing(cas_ds) AndAlso cas_ds.Rows.Count > 0 Then
             cas_rn_from_groups = CopyValuesToList(cas_ds, "cas_rn", CopyMode.All)
         End If
 
@@ -412,7 +412,7 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         End If
         Dim cas_rn_from_groups As New List(Of String)
         Dim cas_ds As DataTable = ds.Tables("sys_loc_code")
-        If Not IsNothing(cas_ds) Then
+        If Not IsNothing(cas_ds) AndAlso cas_ds.Rows.Count > 0 Then
             cas_rn_from_groups = CopyValuesToList(cas_ds, "sys_loc_code", CopyMode.All)
         End If
 

@@ -52,6 +52,19 @@ Public Class ReportsTests
         Assert.Null(report.DataTable)
     End Sub
 
+    <Theory>
+    <InlineData("analyte_groups", "METALS", "cas_rn", "DO")>
+    <InlineData("location_groups", "INLET", "sys_loc_code", "S1")>
+    Public Sub LakeResults_TakesAChoiceBesideAGroupWithoutResults(ByVal group As String, ByVal groupCode As String, ByVal individual As String, ByVal code As String)
+        Dim report As New LakeResults(Connect())
+        report.Parameters.FindParameter(group).Value = groupCode
+        report.Parameters.FindParameter(individual).Value = code
+        report.Execute(1)
+
+        Assert.Null(report.Message)
+        Assert.Equal(6, report.DataTable.Select("analyte_name = 'Dissolved Oxygen'").Length)
+    End Sub
+
     <Fact>
     Public Sub SampleReport_WritesTheSampleCrosstab()
         Dim report As New SampleReport With {.Connection = Connect()}
