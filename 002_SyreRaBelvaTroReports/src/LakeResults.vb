@@ -564,6 +564,25 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         Return Not (p_rows Is Nothing OrElse p_rows.Count <= 0)
     End Function
 
+    ''' <summary>
+    ''' Adds the rows of a query builder's SQL to lake_results. Its date range comes as parameters:
+    ''' from midnight of the start day up to, not including, midnight after the end day. Oracle SQL
+    ''' holds its range as literals.
+    ''' </summary>
+    Private Sub fillLakeResults(ByVal p_dataSet As DataSet, ByVal p_sql As String)
+        Dim command As IDbCommand = Connection.CreateCommand(p_sql)
+        If Not TypeOf (Connection) Is OracleConnection Then
+            command.Parameters.Add(Connection.CreateDataParameter("@start_date", CDate(Parameters.FindParameter("start_date").Value).Date))
+            command.Parameters.Add(Connection.CreateDataParameter("@day_after_end", CDate(Parameters.FindParameter("end_date").Value).Date.AddDays(1)))
+        End If
+        Connection.PrepareTextCommand(command)
+        Dim adapter As IDbDataAdapter = Connection.CreateDataAdapter()
+        adapter.SelectCommand = command
+        adapter.TableMappings.Add("Table", "lake_results")
+        adapter.Fill(p_dataSet)
+        command.Dispose()
+    End Sub
+
     Private Sub InitReportParameters()
         ' m_fid is captured once here. A later change of Connection does not update it.
         m_fid = Connection.FacilityId.ToString()
@@ -715,15 +734,16 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         Dim result_type_qual As String
         If TypeOf (Connection) Is OracleConnection Then
             ' Oracle gets explicit mm/dd/yyyy literals built from the date parts, so the client's
-            ' date format does not matter here.
-            sample_date_qual = String.Format(" (br.result_date BETWEEN TO_DATE('{0}/{1}/{2}','mm/dd/yyyy') AND TO_DATE('{3}/{4}/{5}', 'mm/dd/yyyy')) ", _
+            ' date format does not matter here. The end is the last second of the end day.
+            sample_date_qual = String.Format(" (br.result_date BETWEEN TO_DATE('{0}/{1}/{2}','mm/dd/yyyy') AND TO_DATE('{3}/{4}/{5} 23:59:59', 'mm/dd/yyyy hh24:mi:ss')) ", _
                                              start_sample_date.Month, start_sample_date.Day, start_sample_date.Year, _
                                              end_sample_date.Month, end_sample_date.Day, end_sample_date.Year)
             'sample content
             result_type_qual = " AND (REGEXP_LIKE(br.result_value, '^[-+]?\d+([\.\,]\d*)?$')) " & _
                                "AND (REGEXP_LIKE(br.depth, '^[-+]?\d+([\.\,]\d*)?$')) "
         Else
-            sample_date_qual = String.Format(" (br.result_date BETWEEN '{0}' AND '{1}') ", start_sample_date, end_sample_date)
+            ' fillLakeResults gives the range as parameters, so all of the end day is in it.
+            sample_date_qual = " (br.result_date >= @start_date AND br.result_date < @day_after_end) "
             'sample content
             result_type_qual = " AND (ISNUMERIC(br.result_value)=1) AND (ISNUMERIC(br.depth)=1) "
         End If
@@ -817,13 +837,13 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         If TypeOf (Connection) Is OracleConnection Then
             sample_date_qual = String.Format("(m.start_date BETWEEN " & _
                                              "TO_DATE('{0}/{1}/{2}','mm/dd/yyyy') AND " & _
-                                             "TO_DATE('{3}/{4}/{5}', 'mm/dd/yyyy'))",
+                                             "TO_DATE('{3}/{4}/{5} 23:59:59', 'mm/dd/yyyy hh24:mi:ss'))",
                                              start_sample_date.Month, start_sample_date.Day, start_sample_date.Year, _
                                              end_sample_date.Month, end_sample_date.Day, end_sample_date.Year)
             'sample content
             result_type_qual = " AND (REGEXP_LIKE(m.secchi_depth, '^[-+]?\d+([\.\,]\d*)?$'))"
         Else
-            sample_date_qual = String.Format("(m.start_date BETWEEN '{0}' AND '{1}')", start_sample_date, end_sample_date)
+            sample_date_qual = "(m.start_date >= @start_date AND m.start_date < @day_after_end)"
             'sample content
             result_type_qual = " AND (ISNUMERIC(m.secchi_depth)=1)"
         End If
@@ -872,13 +892,13 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         If TypeOf (Connection) Is OracleConnection Then
             sample_date_qual = String.Format("(lp.measurement_date BETWEEN " & _
                                              "TO_DATE('{0}/{1}/{2}','mm/dd/yyyy') AND " & _
-                                             "TO_DATE('{3}/{4}/{5}', 'mm/dd/yyyy'))",
+                                             "TO_DATE('{3}/{4}/{5} 23:59:59', 'mm/dd/yyyy hh24:mi:ss'))",
                                              start_sample_date.Month, start_sample_date.Day, start_sample_date.Year, _
                                              end_sample_date.Month, end_sample_date.Day, end_sample_date.Year)
             'sample content
             result_type_qual = " AND (REGEXP_LIKE(lp.param_value, '^[-+]?\d+([\.\,]\d*)?$'))"
         Else
-            sample_date_qual = String.Format("(lp.measurement_date BETWEEN '{0}' AND '{1}')", start_sample_date, end_sample_date)
+            sample_date_qual = "(lp.measurement_date >= @start_date AND lp.measurement_date < @day_after_end)"
             'sample content
             result_type_qual = " AND (ISNUMERIC(lp.param_value)=1)"
         End If
@@ -994,7 +1014,7 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
 
     ''' <summary>
     ''' Validation must run before the queries because depth text is inserted as typed. The date
-    ''' swap must also run first so that BETWEEN gets start &lt;= end.
+    ''' swap must also run first so that the date range gets start &lt;= end.
     ''' </summary>
     Public Sub Execute(ByVal p_facilityId As Integer, ByVal p_eBatch As Integer) Implements Common.Reports.IExecutableReport.Execute
         Try
@@ -1026,13 +1046,13 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
             Dim query As String = BuildResultsQuery()
             ' All three queries fill lake_results, so their rows collect in one table. A query
             ' that builds to Nothing is skipped.
-            If Not query Is Nothing Then Connection.Fill(data_set, "lake_results", query)
+            If Not query Is Nothing Then fillLakeResults(data_set, query)
 
             query = BuildSecchiQuery()
-            If Not query Is Nothing Then Connection.Fill(data_set, "lake_results", query)
+            If Not query Is Nothing Then fillLakeResults(data_set, query)
 
             query = BuildLocParamQuery()
-            If Not query Is Nothing Then Connection.Fill(data_set, "lake_results", query)
+            If Not query Is Nothing Then fillLakeResults(data_set, query)
 
             m_results = data_set.Tables("lake_results")
             data_set.Dispose()

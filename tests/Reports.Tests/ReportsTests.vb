@@ -66,6 +66,33 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub LakeResults_TakesInAllOfTheEndDay()
+        Dim report As New LakeResults(Connect())
+        report.Parameters.FindParameter("start_date").Value = New Date(2020, 1, 1)
+        report.Parameters.FindParameter("end_date").Value = New Date(2020, 6, 1)
+        report.Execute(1)
+
+        ' The water surface elevations of 8:00 and 16:00 on the end day
+        Assert.Null(report.Message)
+        Assert.Equal(2, report.DataTable.Select("analyte_name = 'Water Surface Elevation'").Length)
+    End Sub
+
+    <Fact>
+    Public Sub LakeResults_ReadsTheDateRangeAlikeUnderADayFirstCulture()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Dim report As New LakeResults(Connect())
+            report.Execute(1)
+
+            Assert.Null(report.Message)
+            Assert.Equal(6, report.DataTable.Select("analyte_name = 'Secchi Depth'").Length)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SampleReport_WritesTheSampleCrosstab()
         Dim report As New SampleReport With {.Connection = Connect()}
         report.Execute(1)
