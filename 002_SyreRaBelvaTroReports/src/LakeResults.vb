@@ -975,8 +975,8 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
                     'convert the results to its standard unit
                     standard_unit = analyte_defs(0).Item("standard_unit").ToString
                 Else
-                    ' Returns without setting m_message, so Execute discards the results and
-                    ' leaves no message.
+                    ' Execute discards the results and shows this message.
+                    m_message = String.Format("The report output is missing a standard unit for {0}, which has results in several units.", analyte_name)
                     Return False
                 End If
 

@@ -1,6 +1,7 @@
 -- Lake results for the report tests, on top of db/seed.sql: facility 1 with stations S1 and S2,
 -- two summers of hypolimnetic temperature and oxygen, nutrients and chlorophyll, Secchi depths and
--- location parameters; an analyte group and a station group without results.
+-- location parameters (air temperature in 2019, in two units); an analyte group and a station group
+-- without results.
 INSERT INTO dt_facility (facility_id, facility_code, facility_name, start_of_summer) VALUES (1, 'LAKE1', 'Test Lake', '06/01');
 INSERT INTO dt_location (facility_id, sys_loc_code, loc_name) VALUES (1, 'S1', 'Station 1'), (1, 'S2', 'Station 2');
 INSERT INTO dt_coordinate (facility_id, sys_loc_code, coord_type_code, identifier, x_coord, y_coord) VALUES
@@ -20,6 +21,8 @@ INSERT INTO dt_basic_result (facility_id, sys_loc_code, cas_rn, depth, result_da
 INSERT INTO dt_location_parameter (facility_id, sys_loc_code, param_code, measurement_date, param_value, param_unit) VALUES
     (1, 'S1', 'WSE', '2020-06-01 08:00', '300.5', 'm'), (1, 'S1', 'WSE', '2020-06-01 16:00', '300.7', 'm'),
     (1, 'S1', 'WSE', '2020-07-01', '300.2', 'm');
+INSERT INTO dt_location_parameter (facility_id, sys_loc_code, param_code, measurement_date, param_value, param_unit) VALUES
+    (1, 'S1', 'AIR_TEMP', '2019-07-01', '20', 'deg C'), (1, 'S1', 'AIR_TEMP', '2019-07-02', '70', 'deg F');
 INSERT INTO rt_mth_anl_group (method_analyte_group_code, status_flag) VALUES ('METALS', 'A');
 INSERT INTO rt_mth_anl_group_member (method_analyte_group_code, cas_rn, status_flag) VALUES ('METALS', 'FE', 'A');
 INSERT INTO rt_group (group_code, group_type, status_flag, facility_id) VALUES ('INLET', 'sys_loc_code', 'A', 1);

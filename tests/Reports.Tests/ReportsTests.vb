@@ -93,6 +93,17 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub LakeResults_NamesAnAnalyteInSeveralUnitsWithoutAStandardUnit()
+        Dim report As New LakeResults(Connect())
+        report.Parameters.FindParameter("start_date").Value = New Date(2019, 1, 1)
+        report.Parameters.FindParameter("end_date").Value = New Date(2019, 12, 31)
+        report.Execute(1)
+
+        Assert.Equal("The report output is missing a standard unit for Air Temperature, which has results in several units.", report.Message)
+        Assert.Null(report.DataTable)
+    End Sub
+
+    <Fact>
     Public Sub SampleReport_WritesTheSampleCrosstab()
         Dim report As New SampleReport With {.Connection = Connect()}
         report.Execute(1)
