@@ -451,20 +451,21 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         Return locations
     End Function
     ''' <summary>
-    ''' Depth text goes into the SQL as typed, so ValidateParameters must have passed first.
+    ''' Depth text goes into the SQL as typed, with a comma read as the decimal point, so
+    ''' ValidateParameters must have passed first.
     ''' Example: start 2 with end empty gives " br.depth &gt;= 2". When both are given, BETWEEN
     ''' includes both ends.
     ''' </summary>
     Public Function BuildDepthQualifier() As String
         Dim start_depth As String
         Try
-            start_depth = Parameters.FindParameter("start_depth").Value.ToString
+            start_depth = Parameters.FindParameter("start_depth").Value.ToString.Replace(",", ".")
         Catch
             start_depth = Nothing
         End Try
         Dim end_depth As String
         Try
-            end_depth = Parameters.FindParameter("end_depth").Value.ToString
+            end_depth = Parameters.FindParameter("end_depth").Value.ToString.Replace(",", ".")
         Catch
             end_depth = Nothing
         End Try
