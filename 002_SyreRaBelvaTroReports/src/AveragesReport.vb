@@ -5,7 +5,7 @@ Imports SyreRa.Common.Data
     Implements SyreRa.Common.Reports.IUserReport
 
     Protected _parameters As Common.Reports.ParameterCollection = Nothing
-    Protected m_UnitConverter As New SyreRa.Common.Data.Units(_Connection)
+    Protected m_UnitConverter As SyreRa.Common.Data.Units
 
 #Region "IReport"
 
@@ -100,6 +100,7 @@ Imports SyreRa.Common.Data
         End Get
         Set(ByVal Value As SyreRa.Common.Data.Connection)
             _Connection = Value
+            m_UnitConverter = New SyreRa.Common.Data.Units(Value)
         End Set
     End Property
     Private _Connection As SyreRa.Common.Data.Connection

@@ -138,6 +138,32 @@ Public Class ReportsTests
         Assert.Equal(6.75, Cell(s, "D42").NumericCellValue, 6)
     End Sub
 
+    ' Averages of analysis rows given as they are, as a report built on AveragesReport may give them.
+    Private Class GivenAnalysisAverages
+        Inherits AveragesMonthlyReport
+        Public Analysis As DataTable
+        Protected Overrides Function GetAnalysisData(ByVal facilityId As Integer, ByVal ebatch As Integer) As DataTable
+            Return Analysis
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub MonthlyAverages_ConvertsToTheFirstUnitOfAnAnalyte()
+        Dim analysis As New DataTable()
+        analysis.Columns.Add("result_date", GetType(Date))
+        analysis.Columns.Add("result_value", GetType(String))
+        analysis.Columns.Add("result_unit", GetType(String))
+        analysis.Columns.Add("analyte_name", GetType(String))
+        analysis.Columns.Add("layer", GetType(String))
+        analysis.Rows.Add(New Date(2020, 7, 1), "0.03", "mg/L", "Total Phosphorus", "Epilimnion")
+        analysis.Rows.Add(New Date(2020, 7, 15), "50", "ug/L", "Total Phosphorus", "Epilimnion")
+        Dim report As New GivenAnalysisAverages With {.Connection = Connect(), .Analysis = analysis}
+        report.Execute(1)
+
+        ' 0.03 mg/L and 50 ug/L (0.05 mg/L)
+        Assert.Equal(0.04, Cell(Sheet(report, "Report"), "C5").NumericCellValue, 6)
+    End Sub
+
     <Fact>
     Public Sub HVOD_WritesEachYearsDepletionRateFromItsRegression()
         Dim report As New HVOD With {.Connection = Connect()}
