@@ -239,8 +239,8 @@ Imports SyreRa.Common.Data
         Dim ed As Date = data(data.Count - 1).Item(endcolname)
 
         ' The range starts on the 1st of the first month at midnight, so periods line up with
-        ' calendar months. It ends at 23:59:59 on the last day so the inclusive <= filter keeps
-        ' that day's results.
+        ' calendar months. It ends at 23:59:59 on the last day so the last period takes in that
+        ' day's results.
         sd = New Date(sd.Year, sd.Month, 1, 0, 0, 0)
         ed = New Date(ed.Year, ed.Month, ed.Day, 23, 59, 59)
         Dim helper As DataSetHelper = New DataSetHelper()
@@ -303,10 +303,12 @@ Imports SyreRa.Common.Data
                             ' period of that analyte.
                             averageRow.Item("result_unit") = analytedata(0)("result_unit")
 
-                            datefilter = String.Format(" {0} AND {3} >= #{1}# AND {4} <= #{2}# ", layerfilter, _
-                                                       averageRow.Item("start_date").ToString.Trim, _
-                                                       averageRow.Item("end_date").ToString.Trim, _
-                                                       colname, endcolname)
+                            ' A period runs up to, not including, the next period's start, so a
+                            ' result at midnight on the 1st falls in one period only.
+                            datefilter = String.Format(" {0} AND {3} >= #{1}# AND {3} < #{2}# ", layerfilter, _
+                                                       CDate(averageRow.Item("start_date")).ToString(Globalization.CultureInfo.InvariantCulture), _
+                                                       nsd.ToString(Globalization.CultureInfo.InvariantCulture), _
+                                                       colname)
                             analytedata.RowFilter = crit & datefilter
                             If analytedata.Count > 0 Then
                                 Dim count As Integer = 0
@@ -510,7 +512,7 @@ Imports SyreRa.Common.Data
         Dim data As DataView = New DataView(avg, String.Empty, "start_date ASC", DataViewRowState.CurrentRows)
 
         For Each dateRow As DataRow In dates.Rows
-            data.RowFilter = String.Format("start_date=#{0}#", dateRow("start_date").ToString.Trim)
+            data.RowFilter = String.Format("start_date=#{0}#", CDate(dateRow("start_date")).ToString(Globalization.CultureInfo.InvariantCulture))
             If data.Count > 0 Then
                 'process rows
                 Dim newrow As DataRow = merge.NewRow

@@ -123,8 +123,9 @@ Public Class ReportsTests
 
         Dim s As ISheet = Sheet(report, "Report")
         Assert.Equal("Hypolimnion", Cell(s, "A15").StringCellValue)
-        ' Hypolimnetic oxygen: 7.75 (2020/21) and 9.1 (2021) average to 8.425.
-        Assert.Equal(8.425, Cell(s, "D19").NumericCellValue, 6)
+        ' Hypolimnetic oxygen by month: 9, 7.5 and 6 (2020/21) and 10 and 8.8 (2021); the years'
+        ' 7.5 and 9.4 average to 8.45.
+        Assert.Equal(8.45, Cell(s, "D19").NumericCellValue, 6)
     End Sub
 
     <Fact>
@@ -134,8 +135,8 @@ Public Class ReportsTests
 
         Dim s As ISheet = Sheet(report, "Report")
         Assert.Equal(New Date(2020, 7, 1), Cell(s, "A42").DateCellValue.Value)
-        ' Hypolimnetic oxygen of July 2020: 7.5 (Jul 1) and 6 (Aug 1).
-        Assert.Equal(6.75, Cell(s, "D42").NumericCellValue, 6)
+        ' Hypolimnetic oxygen of July 2020: 7.5 (Jul 1); Aug 1 counts in August only.
+        Assert.Equal(7.5, Cell(s, "D42").NumericCellValue, 6)
     End Sub
 
     ' Averages of analysis rows given as they are, as a report built on AveragesReport may give them.
