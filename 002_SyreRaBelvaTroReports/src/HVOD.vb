@@ -179,8 +179,8 @@ Public Class HVOD
 		Dim startDate As String = Connection.ExecuteScalar(sqlSoS).ToString()
 
 		Try
-			DateTime.TryParse(startDate, tempDate)
-			Return tempDate
+			If DateTime.TryParse(startDate, tempDate) Then Return tempDate
+			Return New DateTime(2000, 5, 1)
 		Catch
 			Return New DateTime(2000, 5, 1)
 		End Try

@@ -1,8 +1,8 @@
 -- Lake results for the report tests, on top of db/seed.sql: facility 1 with stations S1 and S2,
 -- two summers of hypolimnetic temperature and oxygen, nutrients and chlorophyll, Secchi depths and
 -- location parameters (air temperature in 2019, in two units); an analyte group and a station group
--- without results.
-INSERT INTO dt_facility (facility_id, facility_code, facility_name, start_of_summer) VALUES (1, 'LAKE1', 'Test Lake', '06/01');
+-- without results; facility 2 with no start of summer.
+INSERT INTO dt_facility (facility_id, facility_code, facility_name, start_of_summer) VALUES (1, 'LAKE1', 'Test Lake', '06/01'), (2, 'LAKE2', 'Second Lake', NULL);
 INSERT INTO dt_location (facility_id, sys_loc_code, loc_name) VALUES (1, 'S1', 'Station 1'), (1, 'S2', 'Station 2');
 INSERT INTO dt_coordinate (facility_id, sys_loc_code, coord_type_code, identifier, x_coord, y_coord) VALUES
     (1, 'S1', 'LAT LONG', 'PRIMARY', -93.5, 45.1), (1, 'S2', 'LAT LONG', 'PRIMARY', -93.4, 45.2);

@@ -179,6 +179,16 @@ Public Class ReportsTests
         Assert.Equal("HVOD (obs)", Cell(Sheet(report, "chart"), "A4").StringCellValue)
     End Sub
 
+    <Fact>
+    Public Sub HVOD_StartsSummerOnMay1ForALakeWithoutAStartOfSummer()
+        Dim cn As Connection = Connect()
+        cn.SelectFacility(2)
+        Dim report As New HVOD With {.Connection = cn}
+
+        Assert.Equal("5", report.Parameters.FindParameter("sos_month").Value)
+        Assert.Equal("1", report.Parameters.FindParameter("sos_day").Value)
+    End Sub
+
     <Theory>
     <InlineData(Burns_TLI.reportTypes.Burns, 4.76, 4.4742)>
     <InlineData(Burns_TLI.reportTypes.TLI, 53.1884, 49.2656)>
