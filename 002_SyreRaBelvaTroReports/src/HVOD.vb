@@ -858,6 +858,7 @@ Public Class HVOD
 	End Sub
 
 	Public Sub Execute(ByVal p_facilityId As Integer, ByVal p_eBatch As Integer) Implements IUserReport.Execute
+		Dim myEngine As Syncfusion.XlsIO.ExcelEngine = Nothing
 		Try
 			swapMyReversedDates()
 
@@ -873,7 +874,6 @@ Public Class HVOD
 			' out stream
 			Dim oStream As New System.IO.MemoryStream()
 			' excel related variables
-			Dim myEngine As Syncfusion.XlsIO.ExcelEngine
 			Dim myWorkbook As IWorkbook
 			Dim myChart As IChart
 			Dim myWorksheet As IWorksheet
@@ -941,6 +941,11 @@ Public Class HVOD
 			m_output = Nothing
 			m_message = ex.Message
 		Finally
+			' A failed build leaves the engine and its unsaved workbook open; they are released here.
+			If myEngine IsNot Nothing Then
+				myEngine.ThrowNotSavedOnDestroy = False
+				myEngine.Dispose()
+			End If
 		End Try
 	End Sub
 
