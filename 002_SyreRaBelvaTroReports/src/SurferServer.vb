@@ -649,6 +649,8 @@ Public Class SurferServer
 
             Me.WriteBlnFile()
             Me.WriteDatFile()
+            ' With no rows WriteDatFile writes no file and sets Message, so nothing is gridded.
+            If Me.Message IsNot Nothing Then Exit Sub
             Me.WriteLvlFile()
 
             sfApp.Documents.Open(Me.datFile, "")

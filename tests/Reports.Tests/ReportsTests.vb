@@ -189,6 +189,23 @@ Public Class ReportsTests
         Assert.Equal("1", report.Parameters.FindParameter("sos_day").Value)
     End Sub
 
+    <Fact>
+    Public Sub Surfer_SaysThereIsNoDataToPlotForNoResults()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim results As New DataTable()
+        results.Columns.Add("result_date", GetType(Date))
+        results.Columns.Add("depth", GetType(Double))
+        results.Columns.Add("result_value", GetType(String))
+        Dim iso As New SurferServer With {.Results = results, .datFile = Path.Combine(folder, "IsoSurfer.dat"),
+            .xCol = "result_date", .xUnit = SurferServer.unitType.Time, .yCol = "depth", .yUnit = SurferServer.unitType.Distance_Depth,
+            .zCol = "result_value", .yMax = 10, .zGrid = 16}
+        iso.SendToSurfer()
+        Directory.Delete(folder, True)
+
+        Assert.Equal("Surfer Error: No data to plot.", iso.Message)
+    End Sub
+
     <Theory>
     <InlineData(Burns_TLI.reportTypes.Burns, 4.76, 4.4742)>
     <InlineData(Burns_TLI.reportTypes.TLI, 53.1884, 49.2656)>
