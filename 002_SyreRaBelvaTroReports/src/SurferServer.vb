@@ -389,7 +389,6 @@ Public Class SurferServer
             Exit Sub
         End If
 
-        Dim fs As New StreamWriter(Me.datFile, False, System.Text.Encoding.Default)
         Dim minF As Double = Double.MaxValue
         Dim maxF As Double = Double.MinValue
 
@@ -410,6 +409,7 @@ Public Class SurferServer
         ' un-negated here, e.g. "depth <= 30 AND depth >= 0".
         Dim filter As String = String.Format("depth <= {0} AND depth >= {1}", sMax, sMin)
         Dim rows() As DataRow = Me.Results.Select(filter)
+        Dim fs As New StreamWriter(Me.datFile, False, System.Text.Encoding.Default)
 
         For i As Integer = 0 To rows.Length - 1 Step 1
             row = rows(i)
