@@ -657,6 +657,8 @@ Public Class SurferServer
             Dim overlay As Object
             Dim c As Object
 
+            ' The window is clamped and negated for GridData only; the given one is put back after.
+            Dim givenYMin As Double = Me.yMin, givenYMax As Double = Me.yMax
             If yUnit = unitType.Distance_Depth Then  'viewing profile as depth (y-axis reversed)
                 If Me.Results.Columns.Contains("max_depth") = False Then
                     Me.Results.Columns.Add("max_depth", GetType(Double), "MAX(depth)")
@@ -695,6 +697,8 @@ Public Class SurferServer
 
             Me.m_grdFile = Path.ChangeExtension(Me.datFile, ".grd")
             sfApp.GridData(Me.datFile, NumCols:=xGrid, NumRows:=yGrid, yMin:=Me.yMin, yMax:=Me.yMax, Algorithm:=Me.InterpolateMethod, ShowReport:=False, OutGrid:=grdFile, OutFmt:=Surfer.SrfGridFormat.srfGridFmtS7)
+            Me.yMin = givenYMin
+            Me.yMax = givenYMax
 
             If Me.m_blnFile IsNot Nothing Then
                 Dim blChk As String = Path.GetFileNameWithoutExtension(grdFile) & "_blanked.grd"
