@@ -384,9 +384,9 @@ namespace SyreRa.Reports.Library._taldara
                             element.InnerText = "relativeToGround";
                             point.AppendChild(element);
 
-                            element = document.CreateElement("coordinates");
+                            element = document.CreateElement("coordinates", Earth.XMLNS);
                             // adjusting height to be above the minimum height
-                            element.InnerText = string.Format("{0},{1},{2}", filteredData[p][Earth.longitude], filteredData[p][Earth.latitude], extrudeScale - depthScale * Convert.ToDouble(filteredData[p][depth_field]));
+                            element.InnerText = string.Format(System.Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", filteredData[p][Earth.longitude], filteredData[p][Earth.latitude], extrudeScale - depthScale * Convert.ToDouble(filteredData[p][depth_field]));
                             point.AppendChild(element);
 
                             placemark.AppendChild(point);

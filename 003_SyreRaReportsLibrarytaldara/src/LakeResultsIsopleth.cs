@@ -368,7 +368,7 @@ namespace SyreRa.Reports.Library._taldara
                             // Altitude is height_abs minus the scaled depth, so deeper samples sit
                             // lower. With depthScale 5 and a deepest depth of 12.3, height_abs is
                             // ceil(61.5) = 62. A depth of 2 lands at 52 and the deepest at 0.5.
-                            element.InnerText = string.Format("{0},{1},{2}", date_view[r][Earth.longitude], date_view[r][Earth.latitude],
+                            element.InnerText = string.Format(System.Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", date_view[r][Earth.longitude], date_view[r][Earth.latitude],
                                 height_abs - (depthScale * Convert.ToDouble(date_view[r]["result_depth"])));
                             point.AppendChild(element);
                             placemark.AppendChild(point);

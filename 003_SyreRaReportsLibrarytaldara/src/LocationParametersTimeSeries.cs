@@ -314,8 +314,8 @@ namespace SyreRa.Reports.Library._taldara
                         placemark.AppendChild(element);
 
                         point = document.CreateElement("Point", Earth.XMLNS);
-                        element = document.CreateElement("coordinates");
-                        element.InnerText = string.Format("{0},{1}", dataView[0][Earth.longitude], dataView[0][Earth.latitude]);
+                        element = document.CreateElement("coordinates", Earth.XMLNS);
+                        element.InnerText = string.Format(System.Globalization.CultureInfo.InvariantCulture, "{0},{1}", dataView[0][Earth.longitude], dataView[0][Earth.latitude]);
                         point.AppendChild(element);
 
                         placemark.AppendChild(point);

@@ -57,13 +57,20 @@ namespace Reports.Library.Tests
             _db = db;
         }
 
-        private static int Placemarks(IExecutableReport report)
+        private static readonly XNamespace Kml = "http://www.opengis.net/kml/2.2";
+
+        private static XDocument Document(IExecutableReport report)
         {
             Assert.True(report.Output != null, report.Message);
             Assert.EndsWith(".kmz", report.Output.Name);
             using (ZipArchive zip = new ZipArchive(new MemoryStream(report.Output.Stream.ToArray())))
             using (Stream kml = zip.Entries.Single().Open())
-                return XDocument.Load(kml).Descendants(XName.Get("Placemark", "http://www.opengis.net/kml/2.2")).Count();
+                return XDocument.Load(kml);
+        }
+
+        private static int Placemarks(IExecutableReport report)
+        {
+            return Document(report).Descendants(Kml + "Placemark").Count();
         }
 
         [Fact]
@@ -85,6 +92,21 @@ namespace Reports.Library.Tests
             report.Execute(1);
 
             Assert.Equal(placemarks, Placemarks(report));
+        }
+
+        [Theory]
+        [InlineData("BasicResultsIsopleth")]
+        [InlineData("LocationParametersTimeSeries")]
+        public void ReportsListReports_PlaceEachPointAtItsStation(string name)
+        {
+            IExecutableReport report = (IExecutableReport)new ReportData(_db.Connect()).GetExecutableReport(name);
+            report.Execute(1);
+
+            // Stations S1 and S2 of ReportsData.sql, longitude then latitude.
+            XElement[] points = Document(report).Descendants(Kml + "Point").ToArray();
+            Assert.NotEmpty(points);
+            foreach (XElement point in points)
+                Assert.Contains(string.Join(",", ((string)point.Element(Kml + "coordinates") ?? "").Split(',').Take(2)), new[] { "-93.5,45.1", "-93.4,45.2" });
         }
 
         [Fact]
