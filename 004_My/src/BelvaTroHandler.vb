@@ -822,7 +822,8 @@ Public Class BelvaTroHandler
         If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
             Return False
         End If
-        For Each indicator As String In _EFD.CommentIndicator
+        ' A format that defines no comment indicators uses "#", as Check_Result does.
+        For Each indicator As String In If(_EFD.CommentIndicator, New String() {"#"})
             ' Only the first column is tested, and a null first cell is never a comment.
             If Not dr.IsNull(0) AndAlso dr(0).ToString.StartsWith(indicator) Then
                 Return True

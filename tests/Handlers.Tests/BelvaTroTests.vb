@@ -42,4 +42,19 @@ Public Class BelvaTroTests
         Assert.True(h.Has_UserVarEA(known))
         Assert.Equal({"WSE", "m"}, {h.GetParamCodeAndUnit(known, param), param("param_unit")})
     End Sub
+
+    <Fact>
+    Public Sub FormatWithoutCommentIndicatorsLoadsWithHashRowsAsComments()
+        Dim id As Integer = TestDatabase.Connection.NewId(Connection.Ids.Facility)
+        Dim lake As String = "Lake" & id
+        TestDatabase.Insert("dt_facility", "facility_id", id, "facility_code", lake)
+        TestDatabase.Insert("dt_location", "facility_id", id, "sys_loc_code", "S1")
+        Dim p As New EddProcessor(TestDatabase.Connection)
+        p.SelectFormat("BelvaTro")
+        ' A format that defines no comment indicators has none (Nothing).
+        p.Definition.CommentIndicator = Nothing
+
+        Assert.True(p.OpenFiles("Event", MakeFile("nomarks.csv", "#LakeName,StationName,Date,Isothermal", lake & ",S1,06/12/2012,N")))
+        Assert.Equal("", p.RowErrors(Row(p, "Event", "LakeName = '" & lake & "'")))
+    End Sub
 End Class
