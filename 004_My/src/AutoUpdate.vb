@@ -642,17 +642,24 @@ Public Class AutoUpdate
         Dim fileStream As FileStream
         ' Open the file for writing
         fileStream = File.Open(fileName, FileMode.Create, FileAccess.ReadWrite)
-        ' read enough bytes from the stream to fill the buffer
-        bytesRead = responseStream.Read(buffer, 0, 4096)
-
-        ' read through the response stream and write the data to the file
-        Do While (bytesRead > 0)
-
-            ' write the bytes read to disk
-            fileStream.Write(buffer, 0, bytesRead)
+        Try
+            ' read enough bytes from the stream to fill the buffer
             bytesRead = responseStream.Read(buffer, 0, 4096)
 
-        Loop
+            ' read through the response stream and write the data to the file
+            Do While (bytesRead > 0)
+
+                ' write the bytes read to disk
+                fileStream.Write(buffer, 0, bytesRead)
+                bytesRead = responseStream.Read(buffer, 0, 4096)
+
+            Loop
+        Catch
+            ' a failed read leaves no temp file behind
+            fileStream.Close()
+            File.Delete(fileName)
+            Throw
+        End Try
 
         ' close file stream
         fileStream.Close()
@@ -785,6 +792,8 @@ Public Class AutoUpdate
             Next
         Catch ex As Exception
             Message.Show(ex, My.Resources.AutoUpdate_Error)
+            ' the caller must not record a failed update as done
+            Throw
         Finally
             Cursor.Current = Cursors.Default
         End Try
