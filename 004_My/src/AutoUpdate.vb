@@ -1129,7 +1129,7 @@ Public Class AutoUpdate
 
 
     Private Shared Function ExecuteESRIRegAsm(ByVal args As String) As Integer
-        Dim esriRegAsmExitCode As Integer
+        Dim esriRegAsmExitCode As Integer = -1
         Try
             Dim psi As New ProcessStartInfo(GetESRIRegAsmPath, args)
             psi.CreateNoWindow = True
