@@ -105,7 +105,7 @@ Public Class EventDataTests
     End Function
 
     <Fact>
-    Public Sub Tool_OpensFormWithStationAndDateTree_AndClosingHidesIt()
+    Public Sub Tool_OpensFormWithStationAndDateTree_ClosingHidesIt_ExitLetsItClose()
         Dim window As SyreRa.BelvaTro.Forms.Application = Open()
         TestDatabase.Connection().SelectFacility(Lake)
         Try
@@ -124,6 +124,10 @@ Public Class EventDataTests
             Assert.Empty(Answering(Nothing, Sub() _Form.Close()))
             Assert.False(_Form.Visible)
             Assert.False(_Form.IsDisposed)
+            ' Application.Exit (the Exit tool) asks each open form to close with this reason.
+            Dim closing As New FormClosingEventArgs(CloseReason.ApplicationExitCall, False)
+            Invoke(_Form, "OnFormClosing", closing)
+            Assert.False(closing.Cancel)
             Answering(Nothing, Sub() window.Close())
             Assert.True(window.IsDisposed)
         Finally

@@ -208,11 +208,12 @@ Namespace BelvaTro.Forms
         End Sub
 
         ''' <summary>
-        ''' Inside an MDI parent the form is hidden instead of closed, so the same instance can be
-        ''' shown again; without a parent, or when the parent closes, it closes normally.
+        ''' Inside an MDI parent a close by the user hides the form instead, so the same instance can
+        ''' be shown again; without a parent, or when the parent or the application closes, it closes
+        ''' normally.
         ''' </summary>
         Private Sub EventData_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-            If Not Me.MdiParent Is Nothing AndAlso e.CloseReason <> CloseReason.MdiFormClosing Then
+            If Not Me.MdiParent Is Nothing AndAlso e.CloseReason = CloseReason.UserClosing Then
                 e.Cancel = True
                 Me.Hide()
             Else
