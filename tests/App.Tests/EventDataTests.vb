@@ -204,11 +204,14 @@ Public Class EventDataTests
                                             profile.Rows(2).Cells("depth").Value = 7.5D
                                             profile.Rows(2).Cells("DO").Value = 6.0F
                                             CType(Member("gridSample"), UltraGrid).Rows(0).Cells("TP").Value = 0.03F
+                                            CType(Member("gridSample"), UltraGrid).Rows(0).Cells("end_depth").Value = 3D
+                                            CType(Member("gridSample"), UltraGrid).Rows(0).Cells("sys_sample_code").Value = "S2"
                                         End Sub))
 
         Assert.Equal("18", Scalar("SELECT param_value FROM dt_location_parameter WHERE sys_loc_code = 'ST1' AND param_code = 'AIR_TEMP' AND measurement_date = '2023-06-15'"))
         Assert.Equal({"9.5", "6", "0.03"}, {Value("DO", "0"), Value("DO", "7.5"), Value("TP", "0")})
         Assert.Equal("18 deg C", Scalar("SELECT result_value || ' ' || result_unit FROM dt_basic_result WHERE sys_loc_code = 'ST1' AND result_date = '2023-06-15' AND cas_rn = 'TEMP' AND depth = 1"))
+        Assert.Equal("CHLA 3 S2,TP 3 S2", Scalar("SELECT string_agg(cas_rn || ' ' || end_depth || ' ' || sys_sample_code, ',' ORDER BY cas_rn) FROM dt_basic_result WHERE sys_loc_code = 'ST1' AND result_date = '2023-06-15' AND depth = 0 AND cas_rn IN ('CHLA', 'TP', 'end_depth', 'sys_sample_code')"))
     End Sub
 
     <Fact>

@@ -169,6 +169,9 @@ Partial Public Class EventData
     ''' table only if that table has a column for its cas_rn.
     ''' </summary>
     Private Sub FillProfileSampleTables()
+        ' The handlers of the last load come off first, so loading does not save each value back.
+        RemoveHandler _ProfileTable.ColumnChanged, AddressOf ColumnChanged
+        RemoveHandler _SampleTable.ColumnChanged, AddressOf ColumnChanged
         _ProfileTable.Rows.Clear()
         _SampleTable.Rows.Clear()
         Dim cas_rn_list As New ArrayList
@@ -358,13 +361,22 @@ Partial Public Class EventData
 
     ''' <summary>
     ''' Writes one edited cell back to dt_basic_result and saves that table. The row key is
-    ''' facility, station, analyte column name, depth and event date.
+    ''' facility, station, analyte column name, depth and event date; Depth To and Sample ID go to
+    ''' each result of the grid row.
     ''' </summary>
     Private Sub ColumnChanged(ByVal sender As Object, ByVal e As System.Data.DataColumnChangeEventArgs)
         Try
             Cursor.Current = Cursors.WaitCursor
             ' Do not insert depth value;wait for reportable_yn to be inserted.
             If e.Column.ColumnName.Equals("depth") Then Exit Sub
+            ' Depth To and Sample ID are not analytes: they belong to every result of the row.
+            If e.Column.ColumnName.Equals("end_depth") OrElse e.Column.ColumnName.Equals("sys_sample_code") Then
+                For Each r As EventDataSet.dt_basic_resultRow In Me.EventDataSet.dt_basic_result
+                    If r.depth = CDec(e.Row("depth")) AndAlso e.Row.Table.Columns.Contains(r.cas_rn) Then r.BeginEdit() : r(e.Column.ColumnName) = e.ProposedValue : r.EndEdit()
+                Next
+                _Connection.Save(CType(Me.EventDataSet.dt_basic_result, System.Data.DataTable), Nothing)
+                Exit Sub
+            End If
 
             ' find the record.
             Dim dr As EventDataSet.dt_basic_resultRow = _
