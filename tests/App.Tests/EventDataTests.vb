@@ -288,6 +288,28 @@ Public Class EventDataTests
     End Sub
 
     <Fact>
+    Public Sub CachedSeriesOfAnAnalyteNoLongerInTheProfile_IsShownUnderItsCode()
+        OpenForm()
+        Activate("Stations ...", "ST1", "2023", "Jun-15")
+        SeriesClick("Profile.Series.Add.Top")
+        ' On an event without temperatures the series is left off the chart, so a change of the
+        ' chart caches it without its drawing.
+        Activate("Stations ...", "ST1", "2023", "Aug-10")
+        Answering(Nothing, Sub() Invoke(_Form, "chartControl_AfterPropertyGrid", New Object() {Nothing}))
+        _Form.Dispose()
+        Scalar("UPDATE rt_mth_anl_group_member SET status_flag = 'I' WHERE cas_rn = 'TEMP'")
+        Try
+            _Form = New EventData(TestDatabase.Connection())
+            _Form.Show()
+
+            Assert.Empty(Activate("Stations ...", "ST1", "2023", "Jun-15"))
+            Assert.Equal({"TEMP"}, Series())
+        Finally
+            Scalar("UPDATE rt_mth_anl_group_member SET status_flag = 'A' WHERE cas_rn = 'TEMP'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CalculateDO_WritesValuesOfTheCalculatorFormulas()
         OpenForm()
         Activate("Stations ...", "ST2", "2023", "Jun-15")

@@ -120,7 +120,7 @@ Partial Public Class EventData
                 .XValues.DataMember = "depth" '' this is the depth 
                 .VertAxis = VerticalAxis.Both
                 .YValues.DataMember = "result_value" '' this is the value
-                .Title = String.Format("{0} ({1})", seriesDescr, dt.Columns(selectSeries).ExtendedProperties.Item("unit"))
+                .Title = If(dt IsNot Nothing AndAlso dt.Columns(selectSeries) IsNot Nothing, String.Format("{0} ({1})", seriesDescr, dt.Columns(selectSeries).ExtendedProperties.Item("unit")), seriesDescr)
                 .DataSource = view
 
             End With
