@@ -310,6 +310,18 @@ Public Class EventDataTests
     End Sub
 
     <Fact>
+    Public Sub AnalyteTypeUnset_TemperatureFoundByItsCode_ShowsCalculation()
+        Scalar("UPDATE rt_analyte SET analyte_type = NULL WHERE cas_rn = 'TEMP'")
+        Try
+            OpenForm()
+
+            Assert.True(CType(Member("toolbarManagerProfile"), UltraToolbarsManager).Toolbars(0).Visible)
+        Finally
+            Scalar("UPDATE rt_analyte SET analyte_type = 1 WHERE cas_rn = 'TEMP'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CalculateDO_WritesValuesOfTheCalculatorFormulas()
         OpenForm()
         Activate("Stations ...", "ST2", "2023", "Jun-15")

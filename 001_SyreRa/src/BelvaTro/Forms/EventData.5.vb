@@ -86,8 +86,8 @@ Namespace BelvaTro.Forms
         End Sub
 
         ''' <summary>
-        ''' Finds the cas_rn for an analyte type, falling back to a cas_rn prefix match; returns
-        ''' Nothing when both lookups miss.
+        ''' Finds the cas_rn for an analyte type, falling back to a cas_rn prefix match in any case;
+        ''' returns Nothing when both lookups miss.
         ''' </summary>
         Private Function userCasRn(ByVal analyte_type As Integer, ByVal analyte_likeness As String) As String
             Dim query1 As String = "SELECT a.cas_rn FROM rt_analyte a "
@@ -95,7 +95,7 @@ Namespace BelvaTro.Forms
             Dim obj As Object = _Connection.ExecuteScalar(query1 + whereClause)
             If obj Is Nothing OrElse obj Is DBNull.Value Then
                 ' Single quotes are doubled so the text stays inside the SQL literal.
-                whereClause = String.Format("WHERE UPPER(a.cas_rn) LIKE '{0}%'", analyte_likeness.ToString.Replace("'", "''"))
+                whereClause = String.Format("WHERE UPPER(a.cas_rn) LIKE '{0}%'", analyte_likeness.ToString.ToUpper.Replace("'", "''"))
                 obj = _Connection.ExecuteScalar(query1 + whereClause)
                 If obj Is Nothing OrElse obj Is DBNull.Value Then
                     Return Nothing
