@@ -395,20 +395,22 @@ Namespace BelvaTro.Forms
             Dim yearNum As Integer
             Dim newnode As UltraTreeNode
 
-            Do While reader.Read()
-                ' The year expression must come back as something the reader can return as Int32,
-                ' or this line throws.
-                yearNum = reader.GetInt32(0)
-                newnode = node.Nodes.Add(String.Empty, (yearNum).ToString())
-                newnode.Override.ShowExpansionIndicator = ShowExpansionIndicator.CheckOnExpand
-                newnode.Tag = yearNum
-                newnode.Override.NodeAppearance.Image = 5
-                newnode = Nothing
-            Loop
-
-            reader.Close()
-            reader = Nothing
-            cmd.Dispose()
+            Try
+                Do While reader.Read()
+                    ' The year expression must come back as something the reader can return as Int32,
+                    ' or this line throws.
+                    yearNum = reader.GetInt32(0)
+                    newnode = node.Nodes.Add(String.Empty, (yearNum).ToString())
+                    newnode.Override.ShowExpansionIndicator = ShowExpansionIndicator.CheckOnExpand
+                    newnode.Tag = yearNum
+                    newnode.Override.NodeAppearance.Image = 5
+                    newnode = Nothing
+                Loop
+            Finally
+                reader.Close()
+                reader = Nothing
+                cmd.Dispose()
+            End Try
 
         End Sub
 
@@ -438,12 +440,12 @@ Namespace BelvaTro.Forms
 
             cmd = _Connection.CreateCommand("select distinct start_date " & _
                 "from dt_measure_datum where facility_id = @facility_id and " & _
-                "(@sys_loc_code is null or sys_loc_code = @sys_loc_code) and start_date between @start_date and @end_date order by start_date asc")
+                "(@sys_loc_code is null or sys_loc_code = @sys_loc_code) and start_date >= @start_date and start_date < @end_date order by start_date asc")
             cmd.Parameters.Add(_Connection.CreateDataParameter("@facility_id", facilityId))
             cmd.Parameters.Add(_Connection.CreateDataParameter("@sys_loc_code", sysLocCode, DbType.String))
             cmd.Parameters.Add(_Connection.CreateDataParameter("@start_date", d1))
-            ' For year node 2021 the range is 2021-01-01 00:00 through 2022-01-01 00:00, and SQL
-            ' BETWEEN includes both ends.
+            ' For year node 2021 the range is 2021-01-01 00:00 up to, but not including, 2022-01-01
+            ' 00:00, so an event at midnight on January 1 is listed under its own year only.
             cmd.Parameters.Add(_Connection.CreateDataParameter("@end_date", d1.AddMonths(12)))
             _Connection.PrepareTextCommand(cmd)
 
