@@ -617,10 +617,13 @@ Partial Public Class EventData
         Dim cacheName As String = CacheGUID()
 
         '' remove the old cache file
-        If (System.IO.File.Exists(cacheName)) Then
-            System.IO.File.Delete(cacheName)
-        End If
-        m_EventMutex.ReleaseMutex()
+        Try
+            If (System.IO.File.Exists(cacheName)) Then
+                System.IO.File.Delete(cacheName)
+            End If
+        Finally
+            m_EventMutex.ReleaseMutex()
+        End Try
 
         '' write the graph and arguments to the series cache -- the 
         '' graph is written as a chart template
@@ -664,14 +667,16 @@ Partial Public Class EventData
             '' as they go out to disk:
             m_EventMutex.WaitOne()
 
-            '' binary serialize version
-            Dim cacheStreamBin As FileStream = File.Open(cacheName, FileMode.Create, FileAccess.Write)
-            Dim binCacheFormatter As BinaryFormatter = New BinaryFormatter
-            binCacheFormatter.Serialize(cacheStreamBin, stuffToCache)
-            cacheStreamBin.Close()
-            cacheStreamBin.Dispose()
-
-            m_EventMutex.ReleaseMutex()
+            '' binary serialize version; the file and the mutex are let go even if the write fails
+            Dim cacheStreamBin As FileStream = Nothing
+            Try
+                cacheStreamBin = File.Open(cacheName, FileMode.Create, FileAccess.Write)
+                Dim binCacheFormatter As BinaryFormatter = New BinaryFormatter
+                binCacheFormatter.Serialize(cacheStreamBin, stuffToCache)
+            Finally
+                If (cacheStreamBin IsNot Nothing) Then cacheStreamBin.Close() : cacheStreamBin.Dispose()
+                m_EventMutex.ReleaseMutex()
+            End Try
         End If
 
         ResetCache()
@@ -696,12 +701,16 @@ Partial Public Class EventData
         End If
 
         Dim binCacheFormatter As BinaryFormatter = New BinaryFormatter
-        Dim cacheStreamBin As FileStream = File.Open(cacheName, FileMode.Open, FileAccess.Read)
+        Dim cacheStreamBin As FileStream = Nothing
         Dim cachedSeriesBin As seriesControl = Nothing
-        cachedSeriesBin = DirectCast(binCacheFormatter.Deserialize(cacheStreamBin), seriesControl)
-        cacheStreamBin.Close()
-        cacheStreamBin.Dispose()
-        m_EventMutex.ReleaseMutex()
+        Try
+            cacheStreamBin = File.Open(cacheName, FileMode.Open, FileAccess.Read)
+            cachedSeriesBin = DirectCast(binCacheFormatter.Deserialize(cacheStreamBin), seriesControl)
+        Finally
+            '' the file and the mutex are let go even if the cache cannot be read
+            If (cacheStreamBin IsNot Nothing) Then cacheStreamBin.Close() : cacheStreamBin.Dispose()
+            m_EventMutex.ReleaseMutex()
+        End Try
 
         '' read the ECS into a dictionary
         m_SeriesControlCache = cachedSeriesBin.seriesArgs
