@@ -186,10 +186,10 @@ Namespace BelvaTro.Forms
         End Sub
 
         Private Sub toolbarManagerProfile_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles toolbarManagerProfile.ToolClick
-            ' An empty unit passes without a prompt; any unit other than "m" asks first, and
-            ' Cancel stops the calculation.
+            ' For a calculation, an empty unit passes without a prompt; any unit other than "m"
+            ' asks first, and Cancel stops the calculation.
             Dim eu As String = cboElevUnit.Text.ToUpper
-            If Not eu.Equals("M") Then
+            If Not eu.Equals("M") AndAlso (e.Tool.Key = "Calculate.pc" OrElse e.Tool.Key = "Calculate.mg") Then
                 If Not eu.Equals(String.Empty) Then
                     Dim s As String = String.Format("Warning: Altitude units given '{0}'; expecting 'm'.  Continue?", eu)
                     Dim rslt As DialogResult = SyreRa.Common.Message.Show(s, SyreRa.Common.Message.Type.Warning, "", "Warning", MessageBoxDefaultButton.Button1)
