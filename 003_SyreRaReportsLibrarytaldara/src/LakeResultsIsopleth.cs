@@ -67,7 +67,7 @@ namespace SyreRa.Reports.Library._taldara
                 // Each unit of depth becomes five units of altitude, which makes vertical spread
                 // visible.
                 double depthScale = 5.0;
-				((IExecutableReport)LakeResults).Execute(facilityId, ebatch);
+				LakeResults.Execute(facilityId, ebatch);
                 DataTable data = LakeResults.DataTable;
                 MemoryStream kml = this.prepareOutput(data.DefaultView, depthScale);
                 string kmlName = AttachmentName() + ".kml";
@@ -152,11 +152,11 @@ namespace SyreRa.Reports.Library._taldara
 		{
 			get
 			{
-				return ((IReport)LakeResults).Parameters;
+				return LakeResults.Parameters;
 			}
 			set
 			{
-				((IReport)LakeResults).Parameters = value;
+				LakeResults.Parameters = value;
 			}
 		}
 		#endregion
