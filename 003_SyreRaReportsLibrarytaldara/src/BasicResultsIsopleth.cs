@@ -58,12 +58,12 @@ namespace SyreRa.Reports.Library._taldara
                 BasicResults.Execute(facilityId, ebatch);
 
                 DataTable dataTable = BasicResults.DataTable;
-                MemoryStream template = prepareOutput(dataTable.DefaultView, depthScale);
+                MemoryStream kmlStream = prepareOutput(dataTable.DefaultView, depthScale);
 
                 string basename = AttachmentName() + ".kml";
 
                 ListDictionary attachments = new ListDictionary();
-                attachments.Add(basename, template);
+                attachments.Add(basename, kmlStream);
 
                 // zip up the attachments
                 MemoryStream zipStream = new MemoryStream();
@@ -274,8 +274,8 @@ namespace SyreRa.Reports.Library._taldara
                 XmlElement placemark = null;
                 XmlElement analyteFolder;
                 XmlElement point;
-                DataView simpleView;
-                DataView filteredData;
+                DataView analyteView;
+                DataView dayView;
                 // time script folder
                 XmlElement timeFolder = null;
 
@@ -286,36 +286,36 @@ namespace SyreRa.Reports.Library._taldara
                 foreach (DataRow analyte in analytes.Rows)
                 {
                     // getting the data
-                    simpleView = new DataView(data.Table);
+                    analyteView = new DataView(data.Table);
                     // Quotes are doubled so a cas_rn containing an apostrophe still yields a valid
                     // filter expression.
-                    simpleView.RowFilter =
+                    analyteView.RowFilter =
                         string.Format(
                             "cas_rn = '{0}'",
                             analyte["cas_rn"].ToString().Replace("'", "''"));
 
-                    if (simpleView.Count == 0) continue;
+                    if (analyteView.Count == 0) continue;
                     // Ascending sort, so row 0 is the smallest result and the last row is the
                     // largest; the same holds for depth after re-sorting below.
-                    simpleView.Sort = "report_result_value";
+                    analyteView.Sort = "report_result_value";
 
                     // get the result range
-                    double normalResult = Convert.ToDouble(simpleView[0]["report_result_value"]);
-                    double anomalousResult = Convert.ToDouble(simpleView[simpleView.Count - 1]["report_result_value"]);
+                    double minResult = Convert.ToDouble(analyteView[0]["report_result_value"]);
+                    double maxResult = Convert.ToDouble(analyteView[analyteView.Count - 1]["report_result_value"]);
 
                     // get the depth range
-                    simpleView.Sort = depth_field;
-                    double topDepth = Convert.ToDouble(simpleView[0][depth_field]);
-                    double bottomDepth = Convert.ToDouble(simpleView[simpleView.Count - 1][depth_field]);
+                    analyteView.Sort = depth_field;
+                    double topDepth = Convert.ToDouble(analyteView[0][depth_field]);
+                    double bottomDepth = Convert.ToDouble(analyteView[analyteView.Count - 1][depth_field]);
 
                     // parent folder with child folders per analyte
                     analyteFolder = document.CreateElement("Folder", Earth.XMLNS);
                     element = document.CreateElement("name", Earth.XMLNS);
-                    element.InnerText = simpleView[0]["cas_rn"].ToString();
+                    element.InnerText = analyteView[0]["cas_rn"].ToString();
                     analyteFolder.AppendChild(element);
 
                     // create the color palette
-                    SortedDictionary<double, System.Drawing.Color> palette = Earth.CreatePalette(normalResult, anomalousResult, 10);
+                    SortedDictionary<double, System.Drawing.Color> palette = Earth.CreatePalette(minResult, maxResult, 10);
 
                     // create a style for each color
                     foreach (KeyValuePair<double, System.Drawing.Color> entry in palette)
@@ -325,37 +325,37 @@ namespace SyreRa.Reports.Library._taldara
                     }
 
                     // adjust the depth of the bottom-most point
-                    int extrudeScale = (int)Math.Ceiling(Math.Abs(bottomDepth * depthScale));
+                    int lift = (int)Math.Ceiling(Math.Abs(bottomDepth * depthScale));
 
                     // get the dates for this set of results
-                    DataTable timeScript = dsHelper.SelectDistinctDate("dates", simpleView, "result_date");
+                    DataTable days = dsHelper.SelectDistinctDate("dates", analyteView, "result_date");
                     // iterate through each time script timeframe
-                    for (int t = 0; t < timeScript.Rows.Count; t++)
+                    for (int t = 0; t < days.Rows.Count; t++)
                     {
-                        DataRow tsMinMax = timeScript.Rows[t];
-                        if (tsMinMax.IsNull("result_date")) continue;
+                        DataRow dateRow = days.Rows[t];
+                        if (dateRow.IsNull("result_date")) continue;
 
                         // filter again by the timescript min and max
-                        filteredData = new DataView(data.Table, simpleView.RowFilter, "facility_id, result_date", simpleView.RowStateFilter);
+                        dayView = new DataView(data.Table, analyteView.RowFilter, "facility_id, result_date", analyteView.RowStateFilter);
                         // The two bounds cover the whole calendar day of this distinct date, so
                         // all samples taken that day land in one time folder.
-                        filteredData.RowFilter += String.Format(" and result_date >= '{0:yyyy-MM-dd} 00:00:00' and result_date <= '{0:yyyy-MM-dd} 23:59:59'", tsMinMax["result_date"]);
+                        dayView.RowFilter += String.Format(" and result_date >= '{0:yyyy-MM-dd} 00:00:00' and result_date <= '{0:yyyy-MM-dd} 23:59:59'", dateRow["result_date"]);
 
-                        if (filteredData.Count == 0) continue;
+                        if (dayView.Count == 0) continue;
 
                         timeFolder = document.CreateElement("Folder", Earth.XMLNS);
                         // try to make a sensible name, takes too long with a range of months
                         element = document.CreateElement("name", Earth.XMLNS);
                         // The folder name comes from the first row's date in the short date format
                         // of the current culture.
-                        element.InnerText = Convert.ToDateTime(filteredData[0]["result_date"]).ToString("d");
+                        element.InnerText = Convert.ToDateTime(dayView[0]["result_date"]).ToString("d");
                         timeFolder.AppendChild(element);
 
                         // create the points for this set
-                        for (int p = 0; p < filteredData.Count; p++)
+                        for (int p = 0; p < dayView.Count; p++)
                         {
                             // look up the right color
-                            double result = Convert.ToDouble(filteredData[p]["report_result_value"]);
+                            double result = Convert.ToDouble(dayView[p]["report_result_value"]);
                             // Keeps the last palette entry whose key is at or below the result.
                             // With keys 0, 10 and 20, a result of 15 picks 10. A result below
                             // every key leaves the default pair, whose key is 0.
@@ -375,8 +375,8 @@ namespace SyreRa.Reports.Library._taldara
                             placemark.AppendChild(element);
 
                             element = document.CreateElement("description", Earth.XMLNS);
-                            element.InnerText = string.Format("Depth: {0}", filteredData[p][depth_field]);
-                            element.InnerText += string.Format("<br/>{0}: {1} {2}", analyte["cas_rn"], result, filteredData[p].Row.IsNull("report_result_unit") ? string.Empty : filteredData[p]["report_result_unit"].ToString());
+                            element.InnerText = string.Format("Depth: {0}", dayView[p][depth_field]);
+                            element.InnerText += string.Format("<br/>{0}: {1} {2}", analyte["cas_rn"], result, dayView[p].Row.IsNull("report_result_unit") ? string.Empty : dayView[p]["report_result_unit"].ToString());
                             placemark.AppendChild(element);
 
                             point = document.CreateElement("Point", Earth.XMLNS);
@@ -386,7 +386,7 @@ namespace SyreRa.Reports.Library._taldara
 
                             element = document.CreateElement("coordinates", Earth.XMLNS);
                             // adjusting height to be above the minimum height
-                            element.InnerText = string.Format(System.Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", filteredData[p][Earth.longitude], filteredData[p][Earth.latitude], extrudeScale - depthScale * Convert.ToDouble(filteredData[p][depth_field]));
+                            element.InnerText = string.Format(System.Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", dayView[p][Earth.longitude], dayView[p][Earth.latitude], lift - depthScale * Convert.ToDouble(dayView[p][depth_field]));
                             point.AppendChild(element);
 
                             placemark.AppendChild(point);
@@ -394,9 +394,9 @@ namespace SyreRa.Reports.Library._taldara
                             // if times are provided then create that, otherwise just keep what we have
 
                             XmlElement ts = null;
-                            if (!filteredData[p].Row.IsNull("result_date"))
+                            if (!dayView[p].Row.IsNull("result_date"))
                             {
-                                DateTime date = Convert.ToDateTime(filteredData[p]["result_date"]);
+                                DateTime date = Convert.ToDateTime(dayView[p]["result_date"]);
                                 ts = document.CreateElement("TimeSpan", Earth.XMLNS);
 
                                 // Truncates to midnight so the span covers the whole sampling day:
