@@ -276,13 +276,13 @@ namespace SyreRa.Reports.Library._taldara
                     if (analyte_view.Count == 0) { continue; }
 
                     analyte_view.Sort = "result_value";
-                    double width_min, width_max;
-                    width_min = Convert.ToDouble(analyte_view[0]["result_value"]);
-                    width_max = Convert.ToDouble(analyte_view[analyte_view.Count - 1]["result_value"]);
+                    double result_min, result_max;
+                    result_min = Convert.ToDouble(analyte_view[0]["result_value"]);
+                    result_max = Convert.ToDouble(analyte_view[analyte_view.Count - 1]["result_value"]);
                     analyte_view.Sort = "result_depth";
-                    double height_min, height_max;
-                    height_min = Convert.ToDouble(analyte_view[0]["result_depth"]);
-                    height_max = Convert.ToDouble(analyte_view[analyte_view.Count - 1]["result_depth"]);
+                    double depth_min, depth_max;
+                    depth_min = Convert.ToDouble(analyte_view[0]["result_depth"]);
+                    depth_max = Convert.ToDouble(analyte_view[analyte_view.Count - 1]["result_depth"]);
 
                     //analyte folder
                     analyte_folder = xmlDoc.CreateElement("Folder", Earth.XMLNS);
@@ -291,7 +291,7 @@ namespace SyreRa.Reports.Library._taldara
                     analyte_folder.AppendChild(element);
 
                     //create a color palette for the analyte
-                    SortedDictionary<double, System.Drawing.Color> palette = Earth.CreatePalette(width_min, width_max, 10);
+                    SortedDictionary<double, System.Drawing.Color> palette = Earth.CreatePalette(result_min, result_max, 10);
 
                     //create new color style for each palette color
                     //to be used like #p[analyte name][color key]
@@ -303,7 +303,7 @@ namespace SyreRa.Reports.Library._taldara
                     }
 
                     //pad the analyte_view depths
-                    int height_abs = (int)Math.Ceiling(Math.Abs(height_max * depthScale));
+                    int height_abs = (int)Math.Ceiling(Math.Abs(depth_max * depthScale));
 
                     //create date leaf folders
                     DataTable dates = helper.SelectDistinctDate("dates", analyte_view, "result_date");
