@@ -58,12 +58,12 @@ namespace SyreRa.Reports.Library._taldara
                 // The table name becomes both the folder name and the first line of its
                 // description.
                 dataTable.TableName = GetType().Name;
-                MemoryStream template = prepareOutput(dataTable.DefaultView);
+                MemoryStream kmlStream = prepareOutput(dataTable.DefaultView);
 
                 string basename = AttachmentName() + ".kml";
 
                 ListDictionary attachments = new ListDictionary();
-                attachments.Add(basename, template);
+                attachments.Add(basename, kmlStream);
 
                 // zip up the attachments
                 MemoryStream zipStream = new MemoryStream();
@@ -346,25 +346,25 @@ namespace SyreRa.Reports.Library._taldara
             LineChart chart = new LineChart(200, 100, LineChartType.SingleDataSet);
 
             // add the values and keep track of the max value for scaling
-            ArrayList data0 = new ArrayList();
+            ArrayList values = new ArrayList();
             float max = float.NegativeInfinity;
             for (int i = 0; i < data.Count; ++i)
             {
                 float value = (float)Convert.ToDouble(data[i]["param_value"]);
-                data0.Add(value);
+                values.Add(value);
                 if (max < value)
                     max = value;
             }
 
             // scale each value by the max to get a percentage
-            for (int i = 0; i < data0.Count; ++i)
+            for (int i = 0; i < values.Count; ++i)
             {
                 // Converts each value to a percentage of the largest, to one decimal: 3.2 with a
                 // max of 8 becomes 40.0.
-                data0[i] = (float)Math.Round(100 * (float)data0[i] / max, 1);
+                values[i] = (float)Math.Round(100 * (float)values[i] / max, 1);
             }
 
-            chart.SetData((float[])data0.ToArray(typeof(float)));
+            chart.SetData((float[])values.ToArray(typeof(float)));
             // The title uses only the earliest row's param_code.
             chart.SetTitle(data[0]["param_code"].ToString());
             return chart.GetUrl();
