@@ -110,25 +110,25 @@ namespace SyreRa.Reports.Library._taldara
         {
             // Accepts an optional sign, digits, and an optional '.' or ',' followed by optional
             // digits. "-3", "2.5" and "7," pass, while ".5", "1e3" and "" fail.
-            string n2S = @"(^[-+]?\d+([\.\,]\d*)?$)";
-            Regex regex = new Regex(n2S, RegexOptions.IgnoreCase | RegexOptions.IgnorePatternWhitespace | RegexOptions.Compiled);
+            string numberPattern = @"(^[-+]?\d+([\.\,]\d*)?$)";
+            Regex numberRegex = new Regex(numberPattern, RegexOptions.IgnoreCase | RegexOptions.IgnorePatternWhitespace | RegexOptions.Compiled);
             string sVal;
             bool result;
 
             try
             {
                 sVal = Parameters.FindParameter("y_min").Value.ToString();
-                result = regex.IsMatch(sVal);
+                result = numberRegex.IsMatch(sVal);
                 if (!result)
                     return "Parameter 'Results\\Y\\Min': Invalid numeric argument supplied.";
 
                 sVal = Parameters.FindParameter("y_max").Value.ToString();
-                result = regex.IsMatch(sVal);
+                result = numberRegex.IsMatch(sVal);
                 if (!result)
                     return "Parameter 'Results\\Y\\Max': Invalid numeric argument supplied.";
 
                 sVal = Parameters.FindParameter("y_scale").Value.ToString();
-                result = regex.IsMatch(sVal);
+                result = numberRegex.IsMatch(sVal);
                 if (!result)
                     return "Parameter 'Results\\Y\\Scale': Invalid numeric argument supplied.";
             }
@@ -137,12 +137,12 @@ namespace SyreRa.Reports.Library._taldara
             try
             {
                 sVal = Parameters.FindParameter("palette_min").Value.ToString();
-                result = regex.IsMatch(sVal);
+                result = numberRegex.IsMatch(sVal);
                 if (!result)
                     return "Parameter 'Palette\\Steps\\Min': Invalid numeric argument supplied.";
 
                 sVal = Parameters.FindParameter("palette_max").Value.ToString();
-                result = regex.IsMatch(sVal);
+                result = numberRegex.IsMatch(sVal);
                 if (!result)
                     return "Parameter 'Palette\\Steps\\Max': Invalid numeric argument supplied.";
             }
@@ -150,17 +150,17 @@ namespace SyreRa.Reports.Library._taldara
             
             // Accepts only positive integers with no leading zero. "100" passes, while "0", "007"
             // and "-5" fail.
-            string n3S = @"(^[1-9]\d*$)";
-            Regex regex2 = new Regex(n3S, RegexOptions.IgnoreCase | RegexOptions.IgnorePatternWhitespace | RegexOptions.Compiled);
+            string positiveIntegerPattern = @"(^[1-9]\d*$)";
+            Regex positiveIntegerRegex = new Regex(positiveIntegerPattern, RegexOptions.IgnoreCase | RegexOptions.IgnorePatternWhitespace | RegexOptions.Compiled);
             try
             {
                 sVal = Parameters.FindParameter("x_grid").Value.ToString();
-                result = regex2.IsMatch(sVal);
+                result = positiveIntegerRegex.IsMatch(sVal);
                 if (!result)
                     return "Parameter 'Interpolation\\Grid\\X': Invalid numeric argument supplied.";
 
                 sVal = Parameters.FindParameter("y_grid").Value.ToString();
-                result = regex2.IsMatch(sVal);
+                result = positiveIntegerRegex.IsMatch(sVal);
                 if (!result)
                     return "Parameter 'Interpolation\\Grid\\Y': Invalid numeric argument supplied.";
             }
@@ -276,20 +276,20 @@ namespace SyreRa.Reports.Library._taldara
                 }
                 Connection.Fill(m_results, "sys_loc_code", sqlStr);
             }
-            var dictLocs = selectDistinct("sys_loc_code", "sys_loc_code");
-            foreach (object key in dictLocs.Keys)
+            var dictStations = selectDistinct("sys_loc_code", "sys_loc_code");
+            foreach (object key in dictStations.Keys)
             {
                 // Keys that came from groups are kept as they are, so a station chosen both ways
                 // appears once in the final list.
                 if(!dictLoc.ContainsKey(key)) dictLoc[key] = "'" + key.ToString().Replace("'", "''") + "'";
             }
 
-            string str2 = myValues(ref dictLoc);
+            string sLocs = joinValues(ref dictLoc);
             dictLoc.Clear();
             dictLoc = null;
-            dictLocs.Clear();
-            dictLocs = null;
-            return str2;
+            dictStations.Clear();
+            dictStations = null;
+            return sLocs;
         }
         /// <summary>
         /// The SortedDictionary removes duplicate keys and keeps the values already quoted for SQL.
@@ -314,7 +314,7 @@ namespace SyreRa.Reports.Library._taldara
         /// Joins the quoted values with commas and no trailing comma. Three values give
         /// 'a','b','c', and an empty dictionary gives an empty string.
         /// </summary>
-        private string myValues(ref SortedDictionary<object, string> p_values)
+        private string joinValues(ref SortedDictionary<object, string> p_values)
         {
             if (p_values == null || p_values.Count == 0) return string.Empty;
 
@@ -582,22 +582,22 @@ namespace SyreRa.Reports.Library._taldara
                 }
                 #endregion
 
-                double dDouble;
+                double dVal;
                 int nVal;
 
                 sParam = Parameters.FindParameter("y_scale").Value.ToString();
                 // TryParse leaves 0 when parsing fails, and that 0 is passed on unchanged.
-                double.TryParse(sParam, out dDouble); iso.xScale = dDouble;
+                double.TryParse(sParam, out dVal); iso.xScale = dVal;
 
                 iso.zCol = "result_value";
                 sParam = Parameters.FindParameter("y_min").Value.ToString();
-                double.TryParse(sParam, out dDouble); iso.yMin = dDouble;
+                double.TryParse(sParam, out dVal); iso.yMin = dVal;
                 sParam = Parameters.FindParameter("y_max").Value.ToString();
-                double.TryParse(sParam, out dDouble); iso.yMax = dDouble;
+                double.TryParse(sParam, out dVal); iso.yMax = dVal;
                 sParam = Parameters.FindParameter("palette_min").Value.ToString();
-                double.TryParse(sParam, out dDouble); iso.zMin = dDouble;
+                double.TryParse(sParam, out dVal); iso.zMin = dVal;
                 sParam = Parameters.FindParameter("palette_max").Value.ToString();
-                double.TryParse(sParam, out dDouble); iso.zMax = dDouble;
+                double.TryParse(sParam, out dVal); iso.zMax = dVal;
 
                 sParam = Parameters.FindParameter("interpolate_method").Value.ToString();
                 // Matching ignores case. An unknown name throws, and the catch below turns that
