@@ -637,8 +637,6 @@ namespace SyreRa.Reports.Library._taldara
 
         private string prepareQuery()
         {
-            string query;
-
             string str_facId = Parameters.FindParameter("facility_id").Value.ToString();
 
             // This must run after m_results is created, because it fills location tables into that
@@ -673,10 +671,8 @@ namespace SyreRa.Reports.Library._taldara
 
             // BETWEEN includes both end dates. Rows come back ordered by station, then date, then
             // depth.
-            query = string.Format("SELECT br.result_date, br.result_value, br.result_unit, br.depth, br.end_depth, COALESCE(l.stream_mile, 0) AS stream_mile FROM dt_basic_result br INNER JOIN dt_location l ON (br.facility_id = l.facility_id AND br.sys_loc_code = l.sys_loc_code) WHERE (br.cas_rn='{0}') AND (br.reportable_yn='Y') AND (br.result_date BETWEEN {1} AND {2}) AND br.sys_loc_code IN ({3}) AND br.facility_id={4} ORDER BY br.facility_id, br.sys_loc_code, br.result_date, br.depth",
+            return string.Format("SELECT br.result_date, br.result_value, br.result_unit, br.depth, br.end_depth, COALESCE(l.stream_mile, 0) AS stream_mile FROM dt_basic_result br INNER JOIN dt_location l ON (br.facility_id = l.facility_id AND br.sys_loc_code = l.sys_loc_code) WHERE (br.cas_rn='{0}') AND (br.reportable_yn='Y') AND (br.result_date BETWEEN {1} AND {2}) AND br.sys_loc_code IN ({3}) AND br.facility_id={4} ORDER BY br.facility_id, br.sys_loc_code, br.result_date, br.depth",
                                    analyte, startDate, endDate, sLocs, str_facId);
-
-            return query;
         }
     }
 }
