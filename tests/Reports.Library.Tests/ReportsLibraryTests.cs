@@ -46,7 +46,7 @@ namespace Reports.Library.Tests
         }
     }
 
-    // The map and Surfer reports (jobs R8-R10), each run through its own code on the results of
+    // The map and Surfer reports, each run through its own code on the results of
     // ReportsData.sql.
     public class ReportsLibraryTests : IClassFixture<ReportsDatabase>
     {
