@@ -118,7 +118,7 @@ Public Class HydrolabHandler
 
     Private Sub HandleCommentRows(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs)
         If e.Action = DataRowAction.Add Then
-            Dim a, b, c, d As Integer
+            Dim colonIndex, slashIndex, firstSlash, lastSlash As Integer
             ' Only the first six lines of each file that do not already start with "#" are
             ' prefixed with "#" and counted; lines already starting with "#" pass through
             ' uncounted.
@@ -127,26 +127,26 @@ Public Class HydrolabHandler
                     e.Row(0) = String.Format("#{0}", e.Row(0))
                     Me._HeaderRows += 1
                     If _HeaderRows = 1 Then
-                        a = e.Row(0).IndexOf(":")
-                        b = e.Row(0).IndexOf("/")
-                        Reservoir = e.Row(0).ToString().Substring(a + 2, b - (a + 2)).Trim
-                        Station = e.Row(0).ToString().Substring(b + 1).Trim
+                        colonIndex = e.Row(0).IndexOf(":")
+                        slashIndex = e.Row(0).IndexOf("/")
+                        Reservoir = e.Row(0).ToString().Substring(colonIndex + 2, slashIndex - (colonIndex + 2)).Trim
+                        Station = e.Row(0).ToString().Substring(slashIndex + 1).Trim
                         inletDepth = GetInletDefaultDepth(Reservoir)
                     End If
 
                     If _HeaderRows = 6 Then
                         'Gets the indexes of the first and the last slash in row 6
-                        c = e.Row(0).IndexOf("/")
-                        d = e.Row(0).LastIndexOf("/")
+                        firstSlash = e.Row(0).IndexOf("/")
+                        lastSlash = e.Row(0).LastIndexOf("/")
                         stationDate = e.Row(0).ToString().Substring(15, 6)
                         stationTime = e.Row(0).ToString().Substring(22, 6)
 
                         ' The text from char 31 up to the first "/" is the surface elevation, the
                         ' text between the first and last "/" is the Secchi depth, and the text
                         ' after the last "/" is the inlet temperature.
-                        Me.surfElevation = e.Row(0).Substring(31, c - 31)
-                        Me.secchiDepth = e.Row(0).Substring(c + 1, d - (c + 1))
-                        Me.inletTemp = e.Row(0).Substring(d + 1)
+                        Me.surfElevation = e.Row(0).Substring(31, firstSlash - 31)
+                        Me.secchiDepth = e.Row(0).Substring(firstSlash + 1, lastSlash - (firstSlash + 1))
+                        Me.inletTemp = e.Row(0).Substring(lastSlash + 1)
                         AddStation = True
                     End If
 
