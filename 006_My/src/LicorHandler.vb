@@ -11,7 +11,7 @@ Public Class LicorHandler
 
         Try
 
-            If e.Action = DataRowAction.Add AndAlso e.Action = DataRowAction.Add Then
+            If e.Action = DataRowAction.Add Then
                 If Not e.Row.Item(0).ToString.StartsWith("#") Then
 
                     ' Read these before the writes below, which shift every column one place
