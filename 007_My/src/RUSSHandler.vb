@@ -32,12 +32,12 @@ Public Class RUSSHandler
 						' the fixed-width load splits it across columns.
 						Dim sHeader As String = String.Format("{0}{1}{2}{3}{4}{5}{6}{7}{8}{9}{10}", e.Row.ItemArray)
 						Dim lower As String = sHeader.ToLower
-						Dim LC_Index As Integer = lower.IndexOf("unit:")
+						Dim LocCodeIndex As Integer = lower.IndexOf("unit:")
 						Dim SiteIndex As Integer = lower.IndexOf("site:")
 						' "unit:" and "site:" are five characters long, so +5 skips the label. The
 						' unit is the text between the labels and the site is everything after
 						' "site:", both trimmed.
-						LocCode = sHeader.Substring(LC_Index + 5, SiteIndex - (LC_Index + 5)).Trim
+						LocCode = sHeader.Substring(LocCodeIndex + 5, SiteIndex - (LocCodeIndex + 5)).Trim
 						Site = sHeader.Substring(SiteIndex + 5).Trim
 					End If
 				End If
@@ -157,11 +157,11 @@ Public Class RUSSHandler
 					With Efd.Tables("RUSS")
 						' The last RUSS row belongs to the file just loaded, so each file adds one
 						' elevation record.
-						Dim loadedLOCCODE As String = .Rows(.Rows.Count - 1)("LocCode").ToString
-						Dim loadedDateTime As String = .Rows(.Rows.Count - 1)("Date").ToString
+						Dim loadedLocCode As String = .Rows(.Rows.Count - 1)("LocCode").ToString
+						Dim loadedDate As String = .Rows(.Rows.Count - 1)("Date").ToString
 						Dim newRow As DataRow = Efd.Tables("Water_Surface_Elevation").NewRow
-						newRow("LocCode") = loadedLOCCODE
-						newRow("Start_Date") = loadedDateTime
+						newRow("LocCode") = loadedLocCode
+						newRow("Start_Date") = loadedDate
 						Efd.Tables("Water_Surface_Elevation").Rows.Add(newRow)
 					End With
 				Catch ex As Exception
