@@ -175,18 +175,18 @@ Partial Public Class EventData
         _ProfileTable.Rows.Clear()
         _SampleTable.Rows.Clear()
         Dim cas_rn_list As New ArrayList
-        Dim converError As Boolean = False
+        Dim conversionError As Boolean = False
         Dim analytesListNotConverted As New List(Of String)
 
-        For Each rowView As EventDataSet.dt_basic_resultRow In Me.EventDataSet.dt_basic_result
+        For Each resultRow As EventDataSet.dt_basic_resultRow In Me.EventDataSet.dt_basic_result
             ' Add the Value to Column in the Profile Table
-            If _ProfileTable.Columns.Contains(rowView.cas_rn) Then
-                Dim drProfileView As DataRow = _ProfileTable.Rows.Find(rowView.depth)
+            If _ProfileTable.Columns.Contains(resultRow.cas_rn) Then
+                Dim drProfileView As DataRow = _ProfileTable.Rows.Find(resultRow.depth)
 
                 ' Add A Row to the profile table
                 If drProfileView Is Nothing Then
                     drProfileView = _ProfileTable.NewRow
-                    drProfileView("depth") = rowView.depth
+                    drProfileView("depth") = resultRow.depth
                     _ProfileTable.Rows.Add(drProfileView)
                 End If
 
@@ -194,83 +194,83 @@ Partial Public Class EventData
                 ' The column error text of a cell carries that result's reportable_yn flag ("Y" or
                 ' "N"). grid_InitializeRow strikes out "N" cells, and ColumnChanged writes the
                 ' text back.
-                If Not rowView.Isreportable_ynNull Then drProfileView.SetColumnError(rowView.cas_rn, rowView.reportable_yn.ToUpper)
+                If Not resultRow.Isreportable_ynNull Then drProfileView.SetColumnError(resultRow.cas_rn, resultRow.reportable_yn.ToUpper)
 
                 ' Get the result unit and value
-                Dim result_value As String = rowView.result_value
-                Dim result_unit As String = rowView.result_unit
+                Dim result_value As String = resultRow.result_value
+                Dim result_unit As String = resultRow.result_unit
 
-                Dim col_unit As String = CStr(drProfileView.Table.Columns(rowView.cas_rn).ExtendedProperties("unit"))
+                Dim col_unit As String = CStr(drProfileView.Table.Columns(resultRow.cas_rn).ExtendedProperties("unit"))
                 Dim new_Value As Double = m_UnitConverter.ConvertValue_ToDouble(result_value, result_unit, col_unit)
 
                 ' Equals is used because NaN = NaN is always False, while Double.Equals treats two
                 ' NaNs as equal. NaN here marks a value that could not be converted.
                 If Not new_Value.Equals(Double.NaN) Then
-                    drProfileView(rowView.cas_rn) = new_Value
+                    drProfileView(resultRow.cas_rn) = new_Value
                     ' Convert the result value and unit to the new_unit
-                    If Not result_unit.Trim.ToLower.Equals(col_unit.Trim.ToLower) Then rowView.result_unit = col_unit : rowView.result_value = CStr(new_Value)
+                    If Not result_unit.Trim.ToLower.Equals(col_unit.Trim.ToLower) Then resultRow.result_unit = col_unit : resultRow.result_value = CStr(new_Value)
                 Else
-                    converError = True
+                    conversionError = True
                     ' Each pair is listed once, for example "'mg/l' => 'ug/l'". Its cell stays
                     ' empty.
-                    Dim converErrorItem As String = String.Format("'{0}' => '{1}'", result_unit, col_unit)
-                    If Not analytesListNotConverted.Contains(converErrorItem) Then analytesListNotConverted.Add(converErrorItem)
+                    Dim conversionErrorItem As String = String.Format("'{0}' => '{1}'", result_unit, col_unit)
+                    If Not analytesListNotConverted.Contains(conversionErrorItem) Then analytesListNotConverted.Add(conversionErrorItem)
                 End If
 
                 drProfileView.EndEdit()
             End If
 
             ' Add the Value to Column in the Sample Table
-            If _SampleTable.Columns.Contains(rowView.cas_rn) Then
-                Dim drSampleView As DataRow = _SampleTable.Rows.Find(rowView.depth)
+            If _SampleTable.Columns.Contains(resultRow.cas_rn) Then
+                Dim drSampleView As DataRow = _SampleTable.Rows.Find(resultRow.depth)
                 ' Get the Sample for the depth
 
                 ' Add A Row to the sample table
                 If drSampleView Is Nothing Then
                     drSampleView = _SampleTable.NewRow
-                    drSampleView("depth") = rowView.depth
+                    drSampleView("depth") = resultRow.depth
                     _SampleTable.Rows.Add(drSampleView)
                 End If
 
                 ' Now add the result value
                 drSampleView.BeginEdit()
-                If Not rowView.Isreportable_ynNull Then drSampleView.SetColumnError(rowView.cas_rn, rowView.reportable_yn.ToUpper)
+                If Not resultRow.Isreportable_ynNull Then drSampleView.SetColumnError(resultRow.cas_rn, resultRow.reportable_yn.ToUpper)
 
                 ' Get the result unit and value
-                Dim result_value As String = rowView.result_value
-                Dim result_unit As String = rowView.result_unit
+                Dim result_value As String = resultRow.result_value
+                Dim result_unit As String = resultRow.result_unit
 
-                Dim col_unit As String = CStr(drSampleView.Table.Columns(rowView.cas_rn).ExtendedProperties("unit"))
+                Dim col_unit As String = CStr(drSampleView.Table.Columns(resultRow.cas_rn).ExtendedProperties("unit"))
                 Dim new_Value As Double = m_UnitConverter.ConvertValue_ToDouble(result_value, result_unit, col_unit)
 
                 If Not new_Value.Equals(Double.NaN) Then
-                    drSampleView(rowView.cas_rn) = new_Value
+                    drSampleView(resultRow.cas_rn) = new_Value
                     ' Convert the result value and unit to the new_unit
-                    If Not result_unit.Trim.ToLower.Equals(col_unit.Trim.ToLower) Then rowView.result_unit = col_unit : rowView.result_value = CStr(new_Value)
+                    If Not result_unit.Trim.ToLower.Equals(col_unit.Trim.ToLower) Then resultRow.result_unit = col_unit : resultRow.result_value = CStr(new_Value)
                 Else
-                    converError = True
-                    Dim converErrorItem As String = String.Format("'{0}' => '{1}'", result_unit, col_unit)
-                    If Not analytesListNotConverted.Contains(converErrorItem) Then analytesListNotConverted.Add(converErrorItem)
+                    conversionError = True
+                    Dim conversionErrorItem As String = String.Format("'{0}' => '{1}'", result_unit, col_unit)
+                    If Not analytesListNotConverted.Contains(conversionErrorItem) Then analytesListNotConverted.Add(conversionErrorItem)
                 End If
 
 
                 drSampleView.EndEdit()
                 ' These two columns are set after EndEdit, outside the edit block.
-                If Not rowView.Isend_depthNull Then drSampleView("end_depth") = rowView.end_depth
-                If Not rowView.Issys_sample_codeNull Then drSampleView("sys_sample_code") = rowView.sys_sample_code
-                If Not rowView.Isreportable_ynNull Then drSampleView.SetColumnError(rowView.cas_rn, rowView.reportable_yn.ToUpper)
+                If Not resultRow.Isend_depthNull Then drSampleView("end_depth") = resultRow.end_depth
+                If Not resultRow.Issys_sample_codeNull Then drSampleView("sys_sample_code") = resultRow.sys_sample_code
+                If Not resultRow.Isreportable_ynNull Then drSampleView.SetColumnError(resultRow.cas_rn, resultRow.reportable_yn.ToUpper)
 
                 drSampleView.EndEdit()
             End If
 
             ' Collects every cas_rn that has a result for this event, whether or not either grid
             ' shows it; the series lists below use it.
-            If cas_rn_list.IndexOf(rowView.cas_rn) < 0 Then cas_rn_list.Add(rowView.cas_rn)
+            If cas_rn_list.IndexOf(resultRow.cas_rn) < 0 Then cas_rn_list.Add(resultRow.cas_rn)
 
         Next
 
         ' Check for conversion Error
-        If converError Then
+        If conversionError Then
             Dim errorMessageDetails As New StringBuilder
             For Each item As String In analytesListNotConverted
                 errorMessageDetails.Append(item)
@@ -289,10 +289,10 @@ Partial Public Class EventData
 
         ' Set the list items to strikout if
         ' The analyte is no longer in the Profile/Sample
-        Dim qryCached As ComboBoxTool = CType(toolbarManagerChart.Tools("Sample.Series.List"), ComboBoxTool)
-        With qryCached
-            Dim capValueList As Infragistics.Win.ValueList = .ValueList
-            Dim Values As Infragistics.Win.ValueListItemEnumerator = capValueList.ValueListItems.GetEnumerator
+        Dim seriesList As ComboBoxTool = CType(toolbarManagerChart.Tools("Sample.Series.List"), ComboBoxTool)
+        With seriesList
+            Dim sampleValueList As Infragistics.Win.ValueList = .ValueList
+            Dim Values As Infragistics.Win.ValueListItemEnumerator = sampleValueList.ValueListItems.GetEnumerator
             While Values.MoveNext
                 Dim oValueItem As Infragistics.Win.ValueListItem = Values.Current
                 ' Strikes out series-list analytes that have no result for this event and clears
@@ -303,12 +303,12 @@ Partial Public Class EventData
                     oValueItem.Appearance.FontData.Strikeout = Infragistics.Win.DefaultableBoolean.False
                 End If
             End While
-            capValueList = Nothing
+            sampleValueList = Nothing
         End With
 
         ' The analyte is no longer in the Profile/Sample
-        qryCached = CType(toolbarManagerChart.Tools("Profile.Series.List"), ComboBoxTool)
-        With qryCached
+        seriesList = CType(toolbarManagerChart.Tools("Profile.Series.List"), ComboBoxTool)
+        With seriesList
             Dim prfValueList As Infragistics.Win.ValueList = .ValueList
             Dim Values As Infragistics.Win.ValueListItemEnumerator = prfValueList.ValueListItems.GetEnumerator
             While Values.MoveNext
@@ -525,18 +525,18 @@ Partial Public Class EventData
                 ' Get the filename
                 Dim filterDate As String = dtEventDate.Value.ToString.Replace("/", "-")
                 FullName = String.Format("{0}{1}_{2:yyyyMMdd}.xls", Settings.GetLocalWorkingFolder(_Connection), grid.Name, filterDate)
-                Dim iobuddy As New SaveFileDialog
-                iobuddy.InitialDirectory = Path.GetDirectoryName(CStr(FullName))
-                iobuddy.FileName = CStr(FullName)
-                iobuddy.Filter = "Microsoft Excel Workbooks (*.xls)|*.xls"
+                Dim saveDialog As New SaveFileDialog
+                saveDialog.InitialDirectory = Path.GetDirectoryName(CStr(FullName))
+                saveDialog.FileName = CStr(FullName)
+                saveDialog.Filter = "Microsoft Excel Workbooks (*.xls)|*.xls"
 
-                If iobuddy.ShowDialog() = DialogResult.OK Then
-                    FullName = iobuddy.FileName
+                If saveDialog.ShowDialog() = DialogResult.OK Then
+                    FullName = saveDialog.FileName
                 Else
                     FullName = String.Empty
                 End If
 
-                iobuddy.Dispose()
+                saveDialog.Dispose()
             End If
 
             ' An empty name means the dialog was cancelled, and nothing is exported.
