@@ -595,7 +595,7 @@ Partial Public Class EventData
         RemoveCacheItem(argItem.seriesName)
 
         '' in ECS:
-        m_SeriesControlCache.Add(argItem.seriesName, DirectCast(argItem, seriesControlArgs))
+        m_SeriesControlCache.Add(argItem.seriesName, argItem)
         m_SeriesCacheDirty = True
 
     End Sub

@@ -95,7 +95,7 @@ Namespace BelvaTro.Forms
             Dim obj As Object = _Connection.ExecuteScalar(query1 + whereClause)
             If obj Is Nothing OrElse obj Is DBNull.Value Then
                 ' Single quotes are doubled so the text stays inside the SQL literal.
-                whereClause = String.Format("WHERE UPPER(a.cas_rn) LIKE '{0}%'", analyte_likeness.ToString.ToUpper.Replace("'", "''"))
+                whereClause = String.Format("WHERE UPPER(a.cas_rn) LIKE '{0}%'", analyte_likeness.ToUpper.Replace("'", "''"))
                 obj = _Connection.ExecuteScalar(query1 + whereClause)
                 If obj Is Nothing OrElse obj Is DBNull.Value Then
                     Return Nothing

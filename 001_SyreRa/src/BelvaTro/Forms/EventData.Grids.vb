@@ -374,7 +374,7 @@ Partial Public Class EventData
                 For Each r As EventDataSet.dt_basic_resultRow In Me.EventDataSet.dt_basic_result
                     If r.depth = CDec(e.Row("depth")) AndAlso e.Row.Table.Columns.Contains(r.cas_rn) Then r.BeginEdit() : r(e.Column.ColumnName) = e.ProposedValue : r.EndEdit()
                 Next
-                _Connection.Save(CType(Me.EventDataSet.dt_basic_result, System.Data.DataTable), Nothing)
+                _Connection.Save(Me.EventDataSet.dt_basic_result, Nothing)
                 Exit Sub
             End If
 
@@ -411,7 +411,7 @@ Partial Public Class EventData
             dr.EndEdit()
             ' A value typed where no result was joins the results; only analyte columns (Single) hold results.
             If dr.RowState = DataRowState.Detached AndAlso e.Column.DataType Is GetType(Single) Then Me.EventDataSet.dt_basic_result.Adddt_basic_resultRow(dr)
-            _Connection.Save(CType(Me.EventDataSet.dt_basic_result, System.Data.DataTable), Nothing)
+            _Connection.Save(Me.EventDataSet.dt_basic_result, Nothing)
         Catch ex As Exception
             SyreRa.Common.Message.Show(ex)
         Finally
@@ -434,7 +434,7 @@ Partial Public Class EventData
             col.Header.Appearance.TextHAlign = HAlign.Center
             ' Assumes the grid is bound directly to a DataTable whose column names match the grid
             ' column keys.
-            dcol = CType(CType(e.Layout.Grid.DataSource, DataTable).Columns(col.Key), DataColumn)
+            dcol = CType(e.Layout.Grid.DataSource, DataTable).Columns(col.Key)
 
             If dcol.ExtendedProperties.ContainsKey("unit") Then
                 'is there a unit value behind this column?
@@ -516,7 +516,7 @@ Partial Public Class EventData
     Private Sub SendToExcel(ByVal grid As UltraGrid)
         If grid Is Nothing Then Exit Sub
         Try
-            Dim FullName As Object = String.Empty
+            Dim FullName As String = String.Empty
             ' Holding Shift skips the dialog and exports to a temp-file path with an .xls
             ' extension.
             If (Control.ModifierKeys And Keys.Shift) = Keys.Shift Then
@@ -526,8 +526,8 @@ Partial Public Class EventData
                 Dim filterDate As String = dtEventDate.Value.ToString.Replace("/", "-")
                 FullName = String.Format("{0}{1}_{2:yyyyMMdd}.xls", Settings.GetLocalWorkingFolder(_Connection), grid.Name, filterDate)
                 Dim saveDialog As New SaveFileDialog
-                saveDialog.InitialDirectory = Path.GetDirectoryName(CStr(FullName))
-                saveDialog.FileName = CStr(FullName)
+                saveDialog.InitialDirectory = Path.GetDirectoryName(FullName)
+                saveDialog.FileName = FullName
                 saveDialog.Filter = "Microsoft Excel Workbooks (*.xls)|*.xls"
 
                 If saveDialog.ShowDialog() = DialogResult.OK Then
@@ -541,12 +541,12 @@ Partial Public Class EventData
 
             ' An empty name means the dialog was cancelled, and nothing is exported.
             If FullName.Length > 0 Then
-                If System.IO.File.Exists(CType(FullName, String)) Then
+                If System.IO.File.Exists(FullName) Then
                     ' Any existing file at the target is removed before the export writes a new
                     ' workbook.
-                    System.IO.File.Delete(CType(FullName, String))
+                    System.IO.File.Delete(FullName)
                 End If
-                XlsIO.ExportToExcel(grid, CStr(FullName), False)
+                XlsIO.ExportToExcel(grid, FullName, False)
                 ' Opens the finished workbook with the program that Windows associates with .xls.
                 System.Diagnostics.Process.Start(FullName)
             End If

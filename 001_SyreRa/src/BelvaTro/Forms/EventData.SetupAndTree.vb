@@ -627,10 +627,8 @@ Namespace BelvaTro.Forms
         'joins SoS back together as VARCHAR after parsing
         Private Sub BindingParse_SoS(ByVal sender As Object, ByVal e As System.Windows.Forms.ConvertEventArgs)
             If (e.DesiredType Is GetType(String)) Then
-                Dim temp As String
                 'recombine
-                temp = String.Format("{0:00}-{1:00}", Me.cboMonth.SelectedItem.DataValue, Me.cboDay.SelectedItem.DataValue)
-                e.Value = temp
+                e.Value = String.Format("{0:00}-{1:00}", Me.cboMonth.SelectedItem.DataValue, Me.cboDay.SelectedItem.DataValue)
             End If
 
         End Sub
