@@ -67,7 +67,7 @@ Public Class EventDataTests
     Private Sub OpenForm()
         _Form = New EventData(TestDatabase.Connection())
         _Form.Show()
-        File.Delete(CStr(Invoke(_Form, "CacheGUID")))
+        File.Delete(CStr(Invoke(_Form, "CacheFileName")))
     End Sub
 
     ''' <summary>Expands the tree along the node texts; the last node is activated. Returns the dialogs seen.</summary>

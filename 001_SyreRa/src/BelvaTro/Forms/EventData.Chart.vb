@@ -314,16 +314,16 @@ Partial Public Class EventData
         End With
 
         '' lake level (elevation vs depth for legibility)
-        Dim minElev, maxDepth As Double
+        Dim maxElev, maxDepth As Double
 
         '' get the lake height entered on the form -- we will use this for 
         '' our bounding datum (max elevation -- might be different than 
         '' sample altitude, but likely not)
-        minElev = 0.0
-        Double.TryParse(numLakeHeight.Value.ToString(), minElev)
+        maxElev = 0.0
+        Double.TryParse(numLakeHeight.Value.ToString(), maxElev)
         '' if no lake height, use sample altitude as default
-        If (minElev = 0.0) Then
-            Double.TryParse(numAltitude.Value.ToString(), minElev)
+        If (maxElev = 0.0) Then
+            Double.TryParse(numAltitude.Value.ToString(), maxElev)
         End If
 
         maxDepth = 0.0
@@ -377,8 +377,8 @@ Partial Public Class EventData
                 .Automatic = False
                 .AutomaticMaximum = False
                 .AutomaticMinimum = False
-                .Maximum = minElev
-                .Minimum = minElev - maxDepth
+                .Maximum = maxElev
+                .Minimum = maxElev - maxDepth
             End With
 
             '' we have no X values, so let's use a canned string to see 
@@ -471,9 +471,9 @@ Partial Public Class EventData
         Dim selectedItemProfile As ValueListItem = DirectCast(seriesModProfile.SelectedItem, ValueListItem)
         Dim selectedItemSample As ValueListItem = DirectCast(seriesModSample.SelectedItem, ValueListItem)
 
-        Dim selectSeries As String = e.Tool.Key
+        Dim toolKey As String = e.Tool.Key
 
-        Select Case selectSeries
+        Select Case toolKey
 
             Case "Profile.Series.Add.Top"
                 AddSeries(selectedItemProfile, "PROFILE", WhichAxis.Top)
@@ -576,7 +576,7 @@ Partial Public Class EventData
     '' remake this series if needed, and it is serialized so
     '' the chart persists between event opens
     Private Sub AddCacheItem(ByRef p_item As ValueListItem, _
-                             ByRef p_data As String, _
+                             ByRef p_table As String, _
                              p_axis As WhichAxis)
 
         Dim argItem As seriesControlArgs
@@ -589,7 +589,7 @@ Partial Public Class EventData
         '' use seriesName to identify a series in the cache
         argItem.seriesName = p_item.DataValue.ToString
         argItem.seriesAxis = p_axis
-        argItem.seriesData = p_data
+        argItem.seriesData = p_table
 
         '' remove any existing item (silent fail if no exist)
         RemoveCacheItem(argItem.seriesName)
@@ -601,7 +601,7 @@ Partial Public Class EventData
     End Sub
 
     '' name of the cache file for the current lake
-    Private Function CacheGUID() As String
+    Private Function CacheFileName() As String
         Return SyreRa.Common.Utilities.File.CleanFileName(String.Format("{0}\{1}.ecs", SyreRa.Common.Settings.GetLocalWorkingFolder(), txtLake.Text))
     End Function
 
@@ -614,7 +614,7 @@ Partial Public Class EventData
         End If
 
         m_EventMutex.WaitOne()
-        Dim cacheName As String = CacheGUID()
+        Dim cacheName As String = CacheFileName()
 
         '' remove the old cache file
         Try
@@ -694,7 +694,7 @@ Partial Public Class EventData
         '' object as they come from disk
         m_EventMutex.WaitOne()
 
-        Dim cacheName As String = CacheGUID()
+        Dim cacheName As String = CacheFileName()
         If (Not File.Exists(cacheName)) Then
             m_EventMutex.ReleaseMutex()
             Exit Sub
