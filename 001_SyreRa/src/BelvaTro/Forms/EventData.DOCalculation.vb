@@ -59,8 +59,8 @@ Namespace BelvaTro.Forms
         Private Sub setupDOAltitude()
             Dim d As Single
             Try
-                Dim en As Boolean = Not numAltitude.Value Is DBNull.Value
-                If en Then
+                Dim hasValue As Boolean = Not numAltitude.Value Is DBNull.Value
+                If hasValue Then
                     ' TryParse sets d to 0 when the text is not a number.
                     Single.TryParse(CStr(numAltitude.Value), d)
                 End If
@@ -71,8 +71,8 @@ Namespace BelvaTro.Forms
             DOCalc.Altitude = d
 
             Try
-                Dim en As Boolean = Not numLakeHeight.Value Is DBNull.Value
-                If en Then
+                Dim hasValue As Boolean = Not numLakeHeight.Value Is DBNull.Value
+                If hasValue Then
                     ' A set lake height replaces the altitude value taken above.
                     Single.TryParse(CStr(numLakeHeight.Value), d)
                     DOCalc.Altitude = d
@@ -111,29 +111,29 @@ Namespace BelvaTro.Forms
         Private Sub setupDOColumns(ByRef dt As DataTable)
             Dim col As DataColumn
 
-            Dim casrns As String = userCasRn(1, "Temp")
+            Dim tempCasRn As String = userCasRn(1, "Temp")
             Dim doCon As String = userCasRn(2, "DOmg")
             Dim doPct As String = userCasRn(3, "DOpc")
 
-            Dim hasTemp As Boolean = casrns IsNot Nothing
+            Dim hasTemp As Boolean = tempCasRn IsNot Nothing
 
             Dim hasDOmg As Boolean = doCon IsNot Nothing
             Dim hasDOpc As Boolean = doPct IsNot Nothing
-            Dim unts As String
+            Dim unit As String
 
             If hasTemp Then
                 Try
                     ' A name not in the table gives Nothing, so the property access throws and the
                     ' catch clears the flag.
-                    col = dt.Columns(casrns)
+                    col = dt.Columns(tempCasRn)
                     If col.ExtendedProperties.Contains("unit") Then
-                        unts = col.ExtendedProperties("unit").ToString.ToUpper
+                        unit = col.ExtendedProperties("unit").ToString.ToUpper
                     Else
-                        unts = String.Empty
+                        unit = String.Empty
                     End If
                     ' Accepts units such as "C" or "DEG C"; a missing unit property gives an empty
                     ' string and fails.
-                    If unts.StartsWith("C") OrElse unts.EndsWith("C") Then
+                    If unit.StartsWith("C") OrElse unit.EndsWith("C") Then
                         DOCalc.Columns.Temp = col
                     Else
                         hasTemp = False
@@ -146,12 +146,12 @@ Namespace BelvaTro.Forms
                 Try
                     col = dt.Columns(doCon)
                     If col.ExtendedProperties.Contains("unit") Then
-                        unts = col.ExtendedProperties("unit").ToString.ToUpper
+                        unit = col.ExtendedProperties("unit").ToString.ToUpper
                     Else
-                        unts = String.Empty
+                        unit = String.Empty
                     End If
                     ' Only an exact "MG/L", ignoring case, is accepted.
-                    If unts.Equals("MG/L") Then
+                    If unit.Equals("MG/L") Then
                         DOCalc.Columns.DOmg = col
                     Else
                         hasDOmg = False
@@ -164,11 +164,11 @@ Namespace BelvaTro.Forms
                 Try
                     col = dt.Columns(doPct)
                     If col.ExtendedProperties.Contains("unit") Then
-                        unts = col.ExtendedProperties("unit").ToString.ToUpper
+                        unit = col.ExtendedProperties("unit").ToString.ToUpper
                     Else
-                        unts = String.Empty
+                        unit = String.Empty
                     End If
-                    If unts.StartsWith("%") Then
+                    If unit.StartsWith("%") Then
                         DOCalc.Columns.DOpc = col
                     Else
                         hasDOpc = False
