@@ -426,7 +426,7 @@ Namespace BelvaTro.Forms
             Dim sysLocCode As Object = DBNull.Value
 
             Dim yr As Integer
-            Dim d1 As DateTime
+            Dim yearStart As DateTime
 
             row = getNodeLocation(node)
             If Not row Is Nothing Then
@@ -436,17 +436,17 @@ Namespace BelvaTro.Forms
             End If
 
             yr = CType(node.Tag, Integer)
-            d1 = New DateTime(yr, 1, 1, 0, 0, 0)
+            yearStart = New DateTime(yr, 1, 1, 0, 0, 0)
 
             cmd = _Connection.CreateCommand("select distinct start_date " & _
                 "from dt_measure_datum where facility_id = @facility_id and " & _
                 "(@sys_loc_code is null or sys_loc_code = @sys_loc_code) and start_date >= @start_date and start_date < @end_date order by start_date asc")
             cmd.Parameters.Add(_Connection.CreateDataParameter("@facility_id", facilityId))
             cmd.Parameters.Add(_Connection.CreateDataParameter("@sys_loc_code", sysLocCode, DbType.String))
-            cmd.Parameters.Add(_Connection.CreateDataParameter("@start_date", d1))
+            cmd.Parameters.Add(_Connection.CreateDataParameter("@start_date", yearStart))
             ' For year node 2021 the range is 2021-01-01 00:00 up to, but not including, 2022-01-01
             ' 00:00, so an event at midnight on January 1 is listed under its own year only.
-            cmd.Parameters.Add(_Connection.CreateDataParameter("@end_date", d1.AddMonths(12)))
+            cmd.Parameters.Add(_Connection.CreateDataParameter("@end_date", yearStart.AddMonths(12)))
             _Connection.PrepareTextCommand(cmd)
 
             Dim reader As IDataReader = cmd.ExecuteReader()
@@ -474,21 +474,20 @@ Namespace BelvaTro.Forms
 
         Private Sub addLocationNodes(ByVal node As Infragistics.Win.UltraWinTree.UltraTreeNode)
             Dim cmd As IDbCommand
-            Dim d1 As DateTime
+            Dim nodeDate As DateTime
             Dim facilityId As Integer = _Connection.FacilityId
-            Dim sysLocCode As Object = DBNull.Value
-            d1 = getNodeDate(node)
+            Dim startDate As Object = DBNull.Value
+            nodeDate = getNodeDate(node)
 
-            ' sysLocCode carries the event date here, not a station code; it stays DBNull when no
-            ' ancestor node holds a date.
-            If d1 <> DateTime.MinValue Then
-                sysLocCode = d1
+            ' startDate stays DBNull when no ancestor node holds a date.
+            If nodeDate <> DateTime.MinValue Then
+                startDate = nodeDate
             End If
 
             cmd = _Connection.CreateCommand("select distinct sys_loc_code from dt_measure_datum where facility_id = @facility_id and start_date = @start_date order by sys_loc_code asc")
             cmd.Parameters.Add(_Connection.CreateDataParameter("@facility_id", facilityId))
             ' The DateTime type is given so a DBNull value still binds as a date parameter.
-            cmd.Parameters.Add(_Connection.CreateDataParameter("@start_date", sysLocCode, DbType.DateTime))
+            cmd.Parameters.Add(_Connection.CreateDataParameter("@start_date", startDate, DbType.DateTime))
             _Connection.PrepareTextCommand(cmd)
             Dim reader As IDataReader = cmd.ExecuteReader()
             Dim newnode As UltraTreeNode
@@ -502,7 +501,7 @@ Namespace BelvaTro.Forms
                 newnode.Tag = Me.EventDataSet.dt_location.FindByfacility_idsys_loc_code(facilityId, sysLocationCode)
                 newnode.Override.NodeAppearance.Image = 6
                 ' Under a date, a location node is a leaf; otherwise it can expand further.
-                If d1 <> DateTime.MinValue Then
+                If nodeDate <> DateTime.MinValue Then
                     newnode.Override.ShowExpansionIndicator = ShowExpansionIndicator.Never
                 Else
                     newnode.Override.ShowExpansionIndicator = ShowExpansionIndicator.CheckOnExpand
