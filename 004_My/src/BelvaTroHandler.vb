@@ -75,21 +75,21 @@ Public Class BelvaTroHandler
     ' 20101019   Added override functionality
     Public Overrides Sub AddDataHandlers(ByRef Efd As EddFormatDefinition)
         _EFD = Efd
-        rt_analyte_detail = CType(Efd.package, DataSet).Tables("rt_analyte_detail")
-        rt_location_param_type = CType(Efd.package, DataSet).Tables("rt_location_param_type")
+        rt_analyte_detail = Efd.package.Tables("rt_analyte_detail")
+        rt_location_param_type = Efd.package.Tables("rt_location_param_type")
 
         ' GetFacilityId uses cn to allocate new facility ids.
         cn = Efd.package.Connection
         ' In Edit mode, dt_facility and dt_location are cleared and refilled from the database, so
         ' lake and station lookups see current reference rows.
         If Efd.package.Connection IsNot Nothing AndAlso Efd.package.Connection.SecurityMode = Connection.SecurityModes.Edit Then
-            If CType(Efd.package, DataSet).Tables.Contains("dt_facility") Then
-                CType(Efd.package, DataSet).Tables("dt_facility").Clear()
-                Efd.package.Connection.Fill(CType(Efd.package, DataSet), "dt_facility", Connection.FillModes.Reference)
+            If Efd.package.Tables.Contains("dt_facility") Then
+                Efd.package.Tables("dt_facility").Clear()
+                Efd.package.Connection.Fill(Efd.package, "dt_facility", Connection.FillModes.Reference)
             End If
-            If CType(Efd.package, DataSet).Tables.Contains("dt_location") Then
-                CType(Efd.package, DataSet).Tables("dt_location").Clear()
-                Efd.package.Connection.Fill(CType(Efd.package, DataSet), "dt_location", Connection.FillModes.Reference)
+            If Efd.package.Tables.Contains("dt_location") Then
+                Efd.package.Tables("dt_location").Clear()
+                Efd.package.Connection.Fill(Efd.package, "dt_location", Connection.FillModes.Reference)
             End If
         End If
 
@@ -98,10 +98,10 @@ Public Class BelvaTroHandler
         _canFireMutex = New Mutex(False, "BelvaTro_Format_UI")
 
         ' Column checks are attached to these four tables only.
-        AddHandler CType(_EFD, DataSet).Tables("Station").ColumnChanged, New DataColumnChangeEventHandler(AddressOf CustomColumnCheck)
-        AddHandler CType(_EFD, DataSet).Tables("Event").ColumnChanged, New DataColumnChangeEventHandler(AddressOf CustomColumnCheck)
-        AddHandler CType(_EFD, DataSet).Tables("Profile").ColumnChanged, New DataColumnChangeEventHandler(AddressOf CustomColumnCheck)
-        AddHandler CType(_EFD, DataSet).Tables("Sample").ColumnChanged, New DataColumnChangeEventHandler(AddressOf CustomColumnCheck)
+        AddHandler _EFD.Tables("Station").ColumnChanged, New DataColumnChangeEventHandler(AddressOf CustomColumnCheck)
+        AddHandler _EFD.Tables("Event").ColumnChanged, New DataColumnChangeEventHandler(AddressOf CustomColumnCheck)
+        AddHandler _EFD.Tables("Profile").ColumnChanged, New DataColumnChangeEventHandler(AddressOf CustomColumnCheck)
+        AddHandler _EFD.Tables("Sample").ColumnChanged, New DataColumnChangeEventHandler(AddressOf CustomColumnCheck)
     End Sub
 
     ' 20101019   Added additional error messages
@@ -252,7 +252,7 @@ Public Class BelvaTroHandler
         ' check for significant digits in result
         If Not Row.IsNull(n) Then
             Dim origValue As String = Row(n).ToString
-            Dim newValue As String = CStr(trimToSigFigs(origValue)).ToString
+            Dim newValue As String = CStr(trimToSigFigs(origValue))
             ' The comparison is textual, so any change to the text raises the warning. "1.50000"
             ' becomes "1.5000" and is flagged even though the number is the same.
             If Not origValue.Equals(newValue) Then badResult = True
@@ -668,7 +668,7 @@ Public Class BelvaTroHandler
             ' Lookup order is the file's Variable section first, then the reference tables for the
             ' row's table type. Only the first match in the Variable section is examined; if that
             ' row is a comment, the search moves on to the reference data.
-            Dim tbl As DataTable = CType(_EFD, DataSet).Tables("Variable")
+            Dim tbl As DataTable = _EFD.Tables("Variable")
             If tbl.Rows.Count > 0 Then
                 ' The name is matched after mapping through the user-variable dictionary. Single
                 ' quotes are doubled because DataTable.Select takes quoted string literals.
@@ -683,7 +683,7 @@ Public Class BelvaTroHandler
             ' Profile and Sample values match analytes by cas_rn or user_var. Event values match
             ' location parameters by param_code or user_var.
             If TableLower.Equals("profile") OrElse TableLower.Equals("sample") Then
-                tbl = CType(_EFD.package, DataSet).Tables("rt_analyte")
+                tbl = _EFD.package.Tables("rt_analyte")
                 If tbl.Rows.Count > 0 Then
                     Dim filter As String = String.Format("cas_rn='{0}'", UserVar.Replace("'", "''"))
                     Dim rows() As DataRow = tbl.Select(filter)
@@ -692,7 +692,7 @@ Public Class BelvaTroHandler
                         Return
                     End If
                 End If
-                tbl = CType(_EFD.package, DataSet).Tables("rt_analyte_detail")
+                tbl = _EFD.package.Tables("rt_analyte_detail")
                 If tbl.Rows.Count > 0 Then
                     Dim filter As String = String.Format("user_var='{0}'", UserVar.Replace("'", "''"))
                     Dim rows() As DataRow = tbl.Select(filter)
@@ -702,7 +702,7 @@ Public Class BelvaTroHandler
                     End If
                 End If
             ElseIf TableLower.Equals("event") Then
-                tbl = CType(_EFD.package, DataSet).Tables("rt_location_param_type")
+                tbl = _EFD.package.Tables("rt_location_param_type")
                 If tbl.Rows.Count > 0 Then
                     Dim filter As String = String.Format("param_code='{0}' OR user_var='{0}'", UserVar.Replace("'", "''"))
                     Dim rows() As DataRow = tbl.Select(filter)
@@ -732,7 +732,7 @@ Public Class BelvaTroHandler
             If LakeCached Then
                 RemoveError(e.Row, Row.Table.Columns("LakeName"), EddErrors.CUSTOM_ERROR_START + 4)
             Else
-                Dim tbl As DataTable = CType(_EFD, DataSet).Tables("Lake")
+                Dim tbl As DataTable = _EFD.Tables("Lake")
                 If tbl.Rows.Count > 0 Then
                     Dim filter As String = String.Format("LakeName='{0}'", LakeName.Replace("'", "''"))
                     Dim rows() As DataRow = tbl.Select(filter)
@@ -741,7 +741,7 @@ Public Class BelvaTroHandler
                         Return
                     End If
                 End If
-                tbl = CType(_EFD.package, DataSet).Tables("dt_facility")
+                tbl = _EFD.package.Tables("dt_facility")
                 If tbl.Rows.Count > 0 Then
                     Dim filter As String = String.Format("facility_code='{0}'", LakeName.Replace("'", "''"))
                     Dim rows() As DataRow = tbl.Select(filter)
@@ -782,7 +782,7 @@ Public Class BelvaTroHandler
                 End If
             End If
 
-            Dim tbl As DataTable = CType(_EFD, DataSet).Tables("Station")
+            Dim tbl As DataTable = _EFD.Tables("Station")
             If tbl.Rows.Count > 0 Then
                 Dim filter As String = String.Format("StationName='{0}' AND LakeName='{1}'", StationName.Replace("'", "''"), LakeName.Replace("'", "''"))
                 Dim rows() As DataRow = tbl.Select(filter)
@@ -798,7 +798,7 @@ Public Class BelvaTroHandler
             Dim HasLake As Boolean = _lakeCache.ContainsKey(LakeName)
             If HasLake Then
                 Dim FacilityId As String = _lakeCache(LakeName)
-                tbl = CType(_EFD.package, DataSet).Tables("dt_location")
+                tbl = _EFD.package.Tables("dt_location")
                 If tbl.Rows.Count > 0 Then
                     Dim filter As String = String.Format("sys_loc_code='{0}' AND facility_id='{1}'", StationName.Replace("'", "''"), FacilityId)
                     Dim rows() As DataRow = tbl.Select(filter)
@@ -1062,7 +1062,7 @@ Public Class BelvaTroHandler
 
         Else
             ' this should only be the case when opening a batch table
-            ReturnValue = SyreRa.EDP.IO.TextFile.LoadFile(filename, CType(DirectCast(Efd, DataSet).Tables(ActiveTable), EddTable))
+            ReturnValue = SyreRa.EDP.IO.TextFile.LoadFile(filename, CType(Efd.Tables(ActiveTable), EddTable))
         End If
 
         Return ReturnValue
@@ -1154,7 +1154,7 @@ Public Class BelvaTroHandler
         ' refresh occurs to update formatted fields based upon values set in other fields
 
         Dim strUpLoadOnlyField As String
-        strUpLoadOnlyField = DirectCast(DirectCast(DirectCast(e, Object).Cell, Object).Column, Object).Key.ToLower()
+        strUpLoadOnlyField = e.Cell.Column.Key.ToLower()
         Select Case strUpLoadOnlyField
 
             Case "lakename"           ' set stationname and rtfname
@@ -1169,7 +1169,7 @@ Public Class BelvaTroHandler
     Private Sub Profile_Refresh(ByVal sender As Object, ByVal e As Object, ByVal edp As Object)
         ' refresh occurs to update formatted fields based upon values set in other fields
 
-        Select Case DirectCast(DirectCast(DirectCast(e, Object).Cell, Object).Column, Object).Key.ToLower()
+        Select Case e.Cell.Column.Key.ToLower()
 
             Case "lakename"           ' set stationname and rtfname
                 edp.AfterCellUpdate(sender, e.Cell.Row.Cells.Item("StationName")) ' DataRowView
@@ -1183,7 +1183,7 @@ Public Class BelvaTroHandler
     Private Sub Sample_Refresh(ByVal sender As Object, ByVal e As Object, ByVal edp As Object)
         ' refresh occurs to update formatted fields based upon values set in other fields
 
-        Select Case DirectCast(DirectCast(DirectCast(e, Object).Cell, Object).Column, Object).Key.ToLower()
+        Select Case e.Cell.Column.Key.ToLower()
 
             Case "lakename"           ' set stationname and rtfname
                 edp.AfterCellUpdate(sender, e.Cell.Row.Cells.Item("StationName")) ' DataRowView
