@@ -396,8 +396,7 @@ Public Class BelvaTroHandler
     End Sub
 
     Public Function GetUserVar(ByVal eddColumnName As String, ByRef eddTable As DataTable) As String
-        Dim n As String = eddTable.TableName
-        Select Case n.ToLower
+        Select Case eddTable.TableName.ToLower
             Case "event"
                 If _userVarEvent.ContainsKey(eddColumnName) Then
                     Return _userVarEvent(eddColumnName)
@@ -469,8 +468,7 @@ Public Class BelvaTroHandler
     Private Function trimToSigFigs(ByRef p_row As System.Data.DataRow, ByVal p_col As String)
         ' Any failure, such as a missing column, yields an empty string rather than an exception.
         Try
-            Dim temp As String = p_row(p_col).ToString
-            Return trimToSigFigs(temp)
+            Return trimToSigFigs(p_row(p_col).ToString)
         Catch
             Return String.Empty
         End Try
@@ -837,15 +835,12 @@ Public Class BelvaTroHandler
             Dim LakeName As String = eddRow("LakeName").ToString
             Dim FacilityId As String
             If _lakeCache.ContainsKey(LakeName) Then
-                FacilityId = _lakeCache(LakeName)
-                Return FacilityId
+                Return _lakeCache(LakeName)
             End If
             ' When the target is dt_facility itself, the lake is being created, so a fresh id
             ' comes from the connection. That id is not cached here.
             If targetRow.Table.TableName.ToLower = "dt_facility" Then
-                Dim NewId As Integer = cn.NewId(Connection.Ids.Facility)
-                FacilityId = NewId.ToString
-                Return FacilityId
+                Return cn.NewId(Connection.Ids.Facility).ToString
             End If
             LakeName = eddRow("LakeName").ToString
             Dim rows() As DataRow = targetRow.Table.DataSet.Tables("dt_facility").Select("facility_code = '" & LakeName.Replace("'", "''") & "'")
@@ -1153,9 +1148,7 @@ Public Class BelvaTroHandler
     Private Sub Event_Refresh(ByVal sender As Object, ByVal e As Object, ByVal edp As Object)
         ' refresh occurs to update formatted fields based upon values set in other fields
 
-        Dim strUpLoadOnlyField As String
-        strUpLoadOnlyField = e.Cell.Column.Key.ToLower()
-        Select Case strUpLoadOnlyField
+        Select Case e.Cell.Column.Key.ToLower()
 
             Case "lakename"           ' set stationname and rtfname
                 edp.AfterCellUpdate(sender, e.Cell.Row.Cells.Item("StationName")) ' DataRowView
