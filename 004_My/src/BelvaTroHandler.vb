@@ -246,12 +246,12 @@ Public Class BelvaTroHandler
     ' Result_Warning - implements warning (not error status) for results having
     '                  more than 4 significant digits
 
-    Private Sub Result_Warning(ByVal n As String, ByVal e As DataColumnChangeEventArgs)
+    Private Sub Result_Warning(ByVal colName As String, ByVal e As DataColumnChangeEventArgs)
         Dim Row As DataRow = e.Row
         Dim badResult As Boolean = False
         ' check for significant digits in result
-        If Not Row.IsNull(n) Then
-            Dim origValue As String = Row(n).ToString
+        If Not Row.IsNull(colName) Then
+            Dim origValue As String = Row(colName).ToString
             Dim newValue As String = CStr(trimToSigFigs(origValue))
             ' The comparison is textual, so any change to the text raises the warning. "1.50000"
             ' becomes "1.5000" and is flagged even though the number is the same.
@@ -259,9 +259,9 @@ Public Class BelvaTroHandler
         End If
 
         If badResult Then
-            AddError(e.Row, e.Row.Table.Columns(n), EddErrors.CUSTOM_ERROR_START + 2)
+            AddError(e.Row, e.Row.Table.Columns(colName), EddErrors.CUSTOM_ERROR_START + 2)
         Else
-            RemoveError(e.Row, e.Row.Table.Columns(n), EddErrors.CUSTOM_ERROR_START + 2)
+            RemoveError(e.Row, e.Row.Table.Columns(colName), EddErrors.CUSTOM_ERROR_START + 2)
         End If
         Row = Nothing
     End Sub
@@ -311,9 +311,9 @@ Public Class BelvaTroHandler
             ' Formats are tried in array order. For 03/04/2010 the culture's short date "d" is
             ' tried first, and month-first patterns come before day-first ones. Any parse failure
             ' returns DBNull.
-            Dim StoS As Date = Date.ParseExact(eddRow("StartOfSummer").ToString, dateFormats, Thread.CurrentThread.CurrentCulture, System.Globalization.DateTimeStyles.None)
+            Dim startOfSummer As Date = Date.ParseExact(eddRow("StartOfSummer").ToString, dateFormats, Thread.CurrentThread.CurrentCulture, System.Globalization.DateTimeStyles.None)
             ' Only month and day are kept: 15 Dec 2010 becomes "12-15".
-            Return String.Format("{0:00}-{1:00}", StoS.Month, StoS.Day)
+            Return String.Format("{0:00}-{1:00}", startOfSummer.Month, startOfSummer.Day)
         Catch ex As Exception
             Return DBNull.Value
         End Try
@@ -485,12 +485,12 @@ Public Class BelvaTroHandler
         ' fraction step and is only cut to maxWidth characters.
         Dim parts() As String = p_val.Split(New Char() {"."c})
         If parts.Length = 2 Then
-            Dim decParts As String = parts(1)
-            Dim dlen As Integer = decParts.Length
+            Dim decPart As String = parts(1)
+            Dim dlen As Integer = decPart.Length
             Dim wLeadZeros As Integer = 0
             Dim ix As Integer
             For ix = 0 To dlen - 1
-                If decParts(ix) <> "0"c Then Exit For
+                If decPart(ix) <> "0"c Then Exit For
                 wLeadZeros = wLeadZeros + 1
             Next
             Dim posSigFigs As Integer = 0
@@ -498,9 +498,9 @@ Public Class BelvaTroHandler
                 If wLeadZeros + ix >= dlen Then Exit For
                 posSigFigs = posSigFigs + 1
             Next
-            Dim fullParts As String = parts(0)
-            Dim intParts As Integer = fullParts.Length
-            Dim fullLen As Integer = intParts + 1 + wLeadZeros + posSigFigs
+            Dim intPart As String = parts(0)
+            Dim intLen As Integer = intPart.Length
+            Dim fullLen As Integer = intLen + 1 + wLeadZeros + posSigFigs
             ' When the kept length reaches maxWidth the plain width cut below applies instead.
             ' Example: "1234567890.12345" gives fullLen 10 + 1 + 0 + 4 = 15, so the result is the
             ' first 14 characters, "1234567890.123".
@@ -986,8 +986,8 @@ Public Class BelvaTroHandler
             ' The key is fieldName mapped through the user-variable names and matched on user_var
             ' or cas_rn; the first matching row wins. With no match, indexing (0) throws and
             ' DBNull is returned, leaving result_unit unchanged.
-            Dim str As String = "user_var='" & GetUserVar(fieldName, eddRow.Table).Replace("'", "''") & "' OR cas_rn='" & GetUserVar(fieldName, eddRow.Table).Replace("'", "''") & "'"
-            Dim row As DataRow = rt_analyte_detail.Select(str)(0)
+            Dim filter As String = "user_var='" & GetUserVar(fieldName, eddRow.Table).Replace("'", "''") & "' OR cas_rn='" & GetUserVar(fieldName, eddRow.Table).Replace("'", "''") & "'"
+            Dim row As DataRow = rt_analyte_detail.Select(filter)(0)
             targetRow("result_unit") = row("standard_unit")
             Return row("cas_rn")
         Catch
@@ -998,8 +998,8 @@ Public Class BelvaTroHandler
     Public Function GetParamCodeAndUnit(ByVal eddRow As DataRow, ByVal targetRow As DataRow)
         Try
             ' Same contract against rt_location_param_type, writing param_unit instead.
-            Dim str As String = "user_var='" & GetUserVar(fieldName, eddRow.Table).Replace("'", "''") & "' OR param_code='" & GetUserVar(fieldName, eddRow.Table).Replace("'", "''") & "'"
-            Dim row As DataRow = rt_location_param_type.Select(str)(0)
+            Dim filter As String = "user_var='" & GetUserVar(fieldName, eddRow.Table).Replace("'", "''") & "' OR param_code='" & GetUserVar(fieldName, eddRow.Table).Replace("'", "''") & "'"
+            Dim row As DataRow = rt_location_param_type.Select(filter)(0)
             targetRow("param_unit") = row("standard_unit")
             Return row("param_code")
         Catch
