@@ -113,8 +113,8 @@ Public Class AutoUpdate
         attemptUpdate = (attemptUpdate AndAlso updateFrequency >= 0)
         If attemptUpdate Then
             Dim currentDateTime As DateTime = DateTime.Now
-            Dim timepan As TimeSpan = currentDateTime.Subtract(lastUpdate)
-            If timepan.Days >= updateFrequency Then
+            Dim elapsed As TimeSpan = currentDateTime.Subtract(lastUpdate)
+            If elapsed.Days >= updateFrequency Then
                 attemptUpdate = True
             Else
                 attemptUpdate = False
@@ -498,13 +498,13 @@ Public Class AutoUpdate
 
         'Next, create a stringbuilder and StringWriter and read the stream into the string
         Dim sb As New StringBuilder()
-        Dim line(1024) As Char
-        Dim offset As Integer = 0
+        Dim buffer(1024) As Char
+        Dim charsRead As Integer = 0
 
-        offset = responseReader.Read(line, 0, 1024)
-        Do While offset > 0
-            sb.Append(line, 0, offset)
-            offset = responseReader.Read(line, 0, 1024)
+        charsRead = responseReader.Read(buffer, 0, 1024)
+        Do While charsRead > 0
+            sb.Append(buffer, 0, charsRead)
+            charsRead = responseReader.Read(buffer, 0, 1024)
         Loop
         responseReader.Close()
 
@@ -515,7 +515,7 @@ Public Class AutoUpdate
         Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
         'create Nodelists of the displayname, iscollection and href properties
         nsmgr.AddNamespace("a", "DAV:")
-        Dim v_nl_Properties As XmlNodeList = doc.SelectNodes("//a:prop/a:displayname", nsmgr)
+        Dim v_nl_Displayname As XmlNodeList = doc.SelectNodes("//a:prop/a:displayname", nsmgr)
         Dim v_nl_Iscollection As XmlNodeList = doc.SelectNodes("//a:prop/a:iscollection", nsmgr)
         Dim v_nl_Getlastmodified As XmlNodeList = doc.SelectNodes("//a:prop/a:getlastmodified", nsmgr)
         ' the xml in the response identifies the resources using the href element
@@ -526,12 +526,12 @@ Public Class AutoUpdate
         Dim resource As Resource
         Dim resourceName As String
         Dim resourceUrl As String
-        Dim seperator As Char() = {"/"c}
-        url = url.ToLower.TrimEnd(seperator)
+        Dim separator As Char() = {"/"c}
+        url = url.ToLower.TrimEnd(separator)
 
-        For i As Integer = 0 To v_nl_Properties.Count - 1
+        For i As Integer = 0 To v_nl_Displayname.Count - 1
             ' create Resource object 
-            resourceName = v_nl_Properties.Item(i).InnerText.ToLower
+            resourceName = v_nl_Displayname.Item(i).InnerText.ToLower
 
             ' do not download or delete files named index.htm
             If resourceName.Equals("index.htm") Then
@@ -542,9 +542,9 @@ Public Class AutoUpdate
             ElseIf resourceName.EndsWith(".pdb") Then
                 Continue For
                 ' is this resource the current folder? (the requested url)
-            ElseIf Not v_nl_Url.Item(i).InnerText.ToLower.TrimEnd(seperator).Equals(url) Then
+            ElseIf Not v_nl_Url.Item(i).InnerText.ToLower.TrimEnd(separator).Equals(url) Then
                 resource = New Resource
-                resource.Name = v_nl_Properties.Item(i).InnerText
+                resource.Name = v_nl_Displayname.Item(i).InnerText
                 resource.IsFolder = Convert.ToBoolean(Convert.ToInt32(v_nl_Iscollection.Item(i).InnerText))
                 resource.Url = v_nl_Url.Item(i).InnerText
                 resource.LastModified = Convert.ToDateTime(v_nl_Getlastmodified.Item(i).InnerText).ToUniversalTime
@@ -759,7 +759,7 @@ Public Class AutoUpdate
             If Not response Is Nothing Then
                 response.Close()
             End If
-            _ProgressUI.IncrementPogressbar(targetPath)
+            _ProgressUI.IncrementProgressbar(targetPath)
         End Try
 
     End Sub

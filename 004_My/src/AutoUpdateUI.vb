@@ -32,7 +32,7 @@ Public Class AutoUpdateUI
             End If
 
         Next
-        ' Maximum is the full key count, one step per IncrementPogressbar call.
+        ' Maximum is the full key count, one step per IncrementProgressbar call.
         Progressbar.Maximum = _FilesNeedsUpdate.Keys.Count
 
     End Sub
@@ -46,7 +46,7 @@ Public Class AutoUpdateUI
         Me.Close()
     End Sub
 
-    Public Sub IncrementPogressbar(ByVal filename As String)
+    Public Sub IncrementProgressbar(ByVal filename As String)
         Progressbar.Increment(1)
 
         ' Shows only the text after the last backslash, so "C:\x\a.dll" shows "a.dll".
