@@ -999,8 +999,6 @@ Public Class AutoUpdate
         ' Are we backing up?  If not jump out.
         If Not _ProgressUI.autoBackup.Checked Then Exit Sub
 
-        Dim downloadPath As String
-        Dim localName As String
         Dim resource As Resource
         Dim url As String
 
@@ -1103,7 +1101,7 @@ Public Class AutoUpdate
     Private Shared Function RegisterAssembly() As Boolean
         Try
             If IsRunningArcGIS10() = True Then
-                Dim execResult As Integer = ExecuteESRIRegAsm(String.Format("{0}{1}{0} /v {2} /p Desktop /s", Convert.ToChar(34), [Assembly].GetExecutingAssembly.Location, GetArcGISRealVersion))
+                Dim execResult As Integer = ExecuteESRIRegAsm(String.Format("{0}{1}{0} /v {2} /p Desktop /s", ControlChars.Quote, [Assembly].GetExecutingAssembly.Location, GetArcGISRealVersion))
                 If execResult = 0 Then Return True
             Else
                 Return RunRegasm("SyreRa.Interfaces.ArcGIS.Desktop.dll")
@@ -1116,7 +1114,7 @@ Public Class AutoUpdate
     Private Shared Function UnRegisterAssembly() As Boolean
         Try
             If IsRunningArcGIS10() = True Then
-                Dim execResult As Integer = ExecuteESRIRegAsm(String.Format("{0}{1}{0} /v {2} /p Desktop /u /s", Convert.ToChar(34), [Assembly].GetExecutingAssembly.Location, GetArcGISRealVersion))
+                Dim execResult As Integer = ExecuteESRIRegAsm(String.Format("{0}{1}{0} /v {2} /p Desktop /u /s", ControlChars.Quote, [Assembly].GetExecutingAssembly.Location, GetArcGISRealVersion))
                 If execResult = 0 Then Return True
             Else
                 Return UnRegAsm()
