@@ -1146,13 +1146,13 @@ Public Class AutoUpdate
         Dim esriRegAsmPath As String = String.Empty
         Try
 
-            Dim rootFramework As String
+            Dim commonFilesFolder As String
             If String.IsNullOrEmpty(Environment.GetEnvironmentVariable("PROCESSOR_ARCHITEW6432")) Then
-                rootFramework = Environment.GetFolderPath(Environment.SpecialFolder.CommonProgramFiles)
+                commonFilesFolder = Environment.GetFolderPath(Environment.SpecialFolder.CommonProgramFiles)
             Else
-                rootFramework = Environment.GetEnvironmentVariable("COMMONPROGRAMFILES(x86)")
+                commonFilesFolder = Environment.GetEnvironmentVariable("COMMONPROGRAMFILES(x86)")
             End If
-            esriRegAsmPath = """" & Path.Combine(rootFramework, "ArcGIS\bin\ESRIRegAsm.exe") & """"
+            esriRegAsmPath = """" & Path.Combine(commonFilesFolder, "ArcGIS\bin\ESRIRegAsm.exe") & """"
 
         Catch ex As Exception
             _Log.Error(ex.Message, ex)
