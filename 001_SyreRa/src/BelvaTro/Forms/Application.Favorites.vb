@@ -41,10 +41,10 @@ Namespace BelvaTro
                 ' Each favorite is stored as a group of values that share the index suffix, so the
                 ' same index links caption, key, type and parent; reusing an index overwrites that
                 ' favorite.
-                _CurrentUser.SetValue("Favorite_Caption_" & index, CType(caption, Object))
-                _CurrentUser.SetValue("Favorite_Key_" & index, CType(key, Object))
-                _CurrentUser.SetValue("Favorite_ToolType_" & index, CType(type, Object))
-                _CurrentUser.SetValue("Favorite_Parent_" & index, CType(parent, Object))
+                _CurrentUser.SetValue("Favorite_Caption_" & index, caption)
+                _CurrentUser.SetValue("Favorite_Key_" & index, key)
+                _CurrentUser.SetValue("Favorite_ToolType_" & index, type)
+                _CurrentUser.SetValue("Favorite_Parent_" & index, parent)
 
             End Sub
 
@@ -61,41 +61,39 @@ Namespace BelvaTro
                     index += 1
                 End If
 
-                If True Then
-                    For j As Integer = 0 To poptool.Tools.Count - 1
-                        ' Children are taken to be either ButtonTool or PopupMenuTool; any other
-                        ' tool type fails the cast below.
-                        If TypeOf poptool.Tools(j) Is ButtonTool Then
-                            Dim tool As ToolBase = poptool.Tools(j)
+                For j As Integer = 0 To poptool.Tools.Count - 1
+                    ' Children are taken to be either ButtonTool or PopupMenuTool; any other
+                    ' tool type fails the cast below.
+                    If TypeOf poptool.Tools(j) Is ButtonTool Then
+                        Dim tool As ToolBase = poptool.Tools(j)
 
-                            If Not ToolExists(tool.Key) Then
-                                ' A button must carry a ReportInfo in its Tag. Its Name, not the
-                                ' tool key, is saved as the key.
-                                Dim info As ReportInfo = CType(poptool.Tools(j).SharedProps.Tag, ReportInfo)
+                        If Not ToolExists(tool.Key) Then
+                            ' A button must carry a ReportInfo in its Tag. Its Name, not the
+                            ' tool key, is saved as the key.
+                            Dim info As ReportInfo = CType(poptool.Tools(j).SharedProps.Tag, ReportInfo)
 
-                                'Save the "Information" about a report to the registry
-                                SaveToSettings(tool.SharedProps.Caption, info.Name, tool.GetType.Name, poptool.Key, index)
+                            'Save the "Information" about a report to the registry
+                            SaveToSettings(tool.SharedProps.Caption, info.Name, tool.GetType.Name, poptool.Key, index)
 
-                                ' These report fields are written only for buttons, under the same
-                                ' index as the values above. Menu entries never get them.
-                                _CurrentUser.SetValue("Favorite_Id_" & index, Convert.ToString(info.Id))
-                                _CurrentUser.SetValue("Favorite_Type_" & index, info.ReportType)
-                                _CurrentUser.SetValue("Favorite_Assembly_" & index, info.AssemblyName)
-                                _CurrentUser.SetValue("Favorite_ObjectName_" & index, info.ObjectName)
+                            ' These report fields are written only for buttons, under the same
+                            ' index as the values above. Menu entries never get them.
+                            _CurrentUser.SetValue("Favorite_Id_" & index, Convert.ToString(info.Id))
+                            _CurrentUser.SetValue("Favorite_Type_" & index, info.ReportType)
+                            _CurrentUser.SetValue("Favorite_Assembly_" & index, info.AssemblyName)
+                            _CurrentUser.SetValue("Favorite_ObjectName_" & index, info.ObjectName)
 
-                                index += 1
-                            End If
-                        Else
-                            'When we see a sub menu item, recursively call ourselves again to add
-                            'each item from within the sub menu
-                            Dim newtool As PopupMenuTool = CType(poptool.Tools(j), PopupMenuTool)
-                            ' The next free index comes back from the submenu and must be carried
-                            ' forward, or later siblings would reuse the submenu's indices. The
-                            ' submenu's entries record this menu's key as their parent.
-                            index = AddTool(newtool, index, poptool)
+                            index += 1
                         End If
-                    Next
-                End If
+                    Else
+                        'When we see a sub menu item, recursively call ourselves again to add
+                        'each item from within the sub menu
+                        Dim newtool As PopupMenuTool = CType(poptool.Tools(j), PopupMenuTool)
+                        ' The next free index comes back from the submenu and must be carried
+                        ' forward, or later siblings would reuse the submenu's indices. The
+                        ' submenu's entries record this menu's key as their parent.
+                        index = AddTool(newtool, index, poptool)
+                    End If
+                Next
 
                 Return index
 
@@ -131,7 +129,7 @@ Namespace BelvaTro
                     ' Only ReportGrid forms have the Pin tool. The form-wide _Pin state is copied
                     ' onto the selected report's button.
                     If TypeOf tabbedMdiManager.TabGroups(0).SelectedTab.Form Is ReportGrid Then
-                        Dim reportForm As ReportGrid = CType((tabbedMdiManager.TabGroups(0).SelectedTab.Form), ReportGrid)
+                        Dim reportForm As ReportGrid = CType(tabbedMdiManager.TabGroups(0).SelectedTab.Form, ReportGrid)
 
                         CType(reportForm.toolbarManager.Tools("Pin"), StateButtonTool).Checked = _Pin
                     End If
@@ -196,34 +194,33 @@ Namespace BelvaTro
                                 ' segment is looked up as a child key, walking down from the first
                                 ' root node. Node names therefore must not contain a backslash.
                                 If (Not node.IsRootLevelNode) Then
-                                    Dim subNode As String() = node.FullPath.Split("\")
+                                    Dim segments As String() = node.FullPath.Split("\")
                                     node = tree.Nodes(0)
-                                    Dim len As Integer = subNode.Length - 1
                                     Dim i As Integer
 
-                                    For i = 1 To len
+                                    For i = 1 To segments.Length - 1
                                         Dim subTool As PopupMenuTool
-                                        If (Not toolbarManager.Tools.Exists(subNode(i) & node.Nodes(subNode(i)).FullPath)) Then
+                                        If (Not toolbarManager.Tools.Exists(segments(i) & node.Nodes(segments(i)).FullPath)) Then
                                             ' The key joins the segment with the child's full
                                             ' path, so folders with the same name under different
                                             ' parents get separate menu tools.
-                                            subTool = New PopupMenuTool(subNode(i) & node.Nodes(subNode(i)).FullPath)
-                                            subTool.SharedProps.Caption = subNode(i)
+                                            subTool = New PopupMenuTool(segments(i) & node.Nodes(segments(i)).FullPath)
+                                            subTool.SharedProps.Caption = segments(i)
                                             toolbarManager.Tools.Add(subTool)
                                         Else
-                                            subTool = CType(toolbarManager.Tools(subNode(i) & node.Nodes.Item(subNode(i)).FullPath), PopupMenuTool)
+                                            subTool = CType(toolbarManager.Tools(segments(i) & node.Nodes.Item(segments(i)).FullPath), PopupMenuTool)
                                         End If
                                         'This checks first if there has been an entry for the new item created under this node
                                         '-------------------------------------------------------------------------------------
-                                        If (Not poptool.Tools.Exists(subNode(i) & node.Nodes.Item(subNode(i)).FullPath)) Then
+                                        If (Not poptool.Tools.Exists(segments(i) & node.Nodes.Item(segments(i)).FullPath)) Then
                                             ' Each folder is attached to its parent menu only
                                             ' once. Descending into it means the report ends up in
                                             ' the deepest selected folder. With no selection, or a
                                             ' root-level one, it goes in the top Favorites menu.
-                                            poptool.Tools.AddTool(subNode(i) & node.Nodes.Item(subNode(i)).FullPath)
+                                            poptool.Tools.AddTool(segments(i) & node.Nodes.Item(segments(i)).FullPath)
                                         End If
                                         poptool = subTool
-                                        node = node.Nodes(subNode(i))
+                                        node = node.Nodes(segments(i))
                                     Next
                                 End If
                             End If
@@ -290,10 +287,7 @@ Namespace BelvaTro
 
                 ' When the option is off nothing is shown. Pane 0 is taken to be the workspace
                 ' explorer.
-                Dim isShowWorkspaceExplorer As Boolean = Options.Current.ShowWorkspaceExplorer
-
-                If Not isShowWorkspaceExplorer Then
-                Else
+                If Options.Current.ShowWorkspaceExplorer Then
                     With dockManager.ControlPanes(0)
                         ' Showing only when hidden makes repeated calls harmless.
                         If Not .IsVisible Then
