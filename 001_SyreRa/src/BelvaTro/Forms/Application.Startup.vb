@@ -104,7 +104,7 @@ Namespace BelvaTro.Forms
                     Try
                         ' The MdiClient paints the area behind the MDI children, and it does not
                         ' take the form's BackColor on its own.
-                        Dim mc As Object = TryCast(c, System.Windows.Forms.MdiClient)
+                        Dim mc As System.Windows.Forms.MdiClient = TryCast(c, System.Windows.Forms.MdiClient)
                         If Not mc Is Nothing Then
                             mc.BackColor = value
                         End If
@@ -136,12 +136,12 @@ Namespace BelvaTro.Forms
         Private Sub LoadFavorites()
             Try
                 Dim key As String
-                Dim n As String = ""
-                Dim t As Object = _CurrentUser.GetValue("Favorite_Total")
+                Dim objectName As String = ""
+                Dim totalFavorites As Object = _CurrentUser.GetValue("Favorite_Total")
                 Dim total As Integer
 
                 ' When Favorite_Total is missing, total stays 0 and no favourites load.
-                If Not String.IsNullOrEmpty(t) Then total = Convert.ToInt32(t)
+                If Not String.IsNullOrEmpty(totalFavorites) Then total = Convert.ToInt32(totalFavorites)
 
                 For i As Integer = 0 To total - 1
 
@@ -168,14 +168,14 @@ Namespace BelvaTro.Forms
                             Me.toolbarManager.Tools.Add(buttonTool)
                         End If
                         buttonTool.SharedProps.Caption = _CurrentUser.GetValue("Favorite_Caption_" & i)
-                        n = ""
+                        objectName = ""
                         If Not _CurrentUser.GetValue("Favorite_ObjectName_" & i) = Nothing Then
-                            n = _CurrentUser.GetValue("Favorite_ObjectName_" & i)
+                            objectName = _CurrentUser.GetValue("Favorite_ObjectName_" & i)
                         End If
                         If Not _CurrentUser.GetValue("Favorite_Assembly_" & i) = Nothing Then
                             If Not _CurrentUser.GetValue("Favorite_Assembly_" & i) = "" Then
-                                ' With assembly "A" and object name "B", n becomes "A,B".
-                                n = _CurrentUser.GetValue("Favorite_Assembly_" & i) & "," & n
+                                ' With assembly "A" and object name "B", objectName becomes "A,B".
+                                objectName = _CurrentUser.GetValue("Favorite_Assembly_" & i) & "," & objectName
                             End If
                         End If
                         Dim id As Integer = 0
@@ -184,8 +184,8 @@ Namespace BelvaTro.Forms
                             ' loads.
                             id = Convert.ToInt32(_CurrentUser.GetValue("Favorite_Id_" & i, "0"))
                         Catch : End Try
-                        Dim ri As ReportInfo = New ReportInfo(id, key, _CurrentUser.GetValue("Favorite_Type_" & i), "", 0, n, buttonTool.SharedProps.Caption)
-                        buttonTool.SharedProps.Tag = ri
+                        Dim info As ReportInfo = New ReportInfo(id, key, _CurrentUser.GetValue("Favorite_Type_" & i), "", 0, objectName, buttonTool.SharedProps.Caption)
+                        buttonTool.SharedProps.Tag = info
                         buttonTool.SharedProps.AppearancesSmall.Appearance.Image = Me.imageList16.Images(OpenDialog.GetImageIndex(_CurrentUser.GetValue("Favorite_Type_" & i)))
                     End If
                     ' The parent popup must already exist by key, either as a designer tool or as
@@ -238,10 +238,10 @@ Namespace BelvaTro.Forms
 
         Private Sub EnableProject()
             Try
-                Dim n As Boolean = Not _Database Is Nothing
+                Dim enabled As Boolean = Not _Database Is Nothing
                 Dim server As String = _Database.Connection.Server
                 If _Database.Connection.SecurityMode = Common.Data.Connection.SecurityModes.Portal Then server = _Login.DataSource.TrimEnd("/\")
-                If n Then
+                If enabled Then
                     If Not _Database.Connection.SelectedFacility Is Nothing Then
                         ' TrimEnd drops the trailing backslash when GetFacility returns nothing,
                         ' so "srv\db\" becomes "srv\db".
@@ -256,31 +256,31 @@ Namespace BelvaTro.Forms
                 End If
                 ' A FacilityId below -1 disables the project items even with a database open; -1
                 ' itself does not.
-                If _Database.Connection.FacilityId < -1 Then n = False
+                If _Database.Connection.FacilityId < -1 Then enabled = False
                 With Me.toolbarManager.Tools
-                    .Item("Data Deliverable").SharedProps.Enabled = n
-                    .Item("Interfaces").SharedProps.Enabled = n
-                    .Item("View.Preferences").SharedProps.Enabled = n
-                    .Item("EQuIS 3.x Database").SharedProps.Enabled = n
-                    .Item("Export Reference Values").SharedProps.Enabled = n
-                    .Item("Data Tables").SharedProps.Enabled = n
-                    .Item("Views").SharedProps.Enabled = n
-                    .Item("Reference Tables").SharedProps.Enabled = n
-                    .Item("Reports").SharedProps.Enabled = n
-                    .Item("Open.Dataset").SharedProps.Enabled = n
-                    .Item("Workspace.Forms").SharedProps.Enabled = n
-                    .Item("Edit.Groups").SharedProps.Enabled = n
-                    .Item("Limno.Vertical Profile").SharedProps.Enabled = n
-                    .Item("Geology.Lithology").SharedProps.Enabled = n
+                    .Item("Data Deliverable").SharedProps.Enabled = enabled
+                    .Item("Interfaces").SharedProps.Enabled = enabled
+                    .Item("View.Preferences").SharedProps.Enabled = enabled
+                    .Item("EQuIS 3.x Database").SharedProps.Enabled = enabled
+                    .Item("Export Reference Values").SharedProps.Enabled = enabled
+                    .Item("Data Tables").SharedProps.Enabled = enabled
+                    .Item("Views").SharedProps.Enabled = enabled
+                    .Item("Reference Tables").SharedProps.Enabled = enabled
+                    .Item("Reports").SharedProps.Enabled = enabled
+                    .Item("Open.Dataset").SharedProps.Enabled = enabled
+                    .Item("Workspace.Forms").SharedProps.Enabled = enabled
+                    .Item("Edit.Groups").SharedProps.Enabled = enabled
+                    .Item("Limno.Vertical Profile").SharedProps.Enabled = enabled
+                    .Item("Geology.Lithology").SharedProps.Enabled = enabled
                     Dim popupInterfaceTool As Infragistics.Win.UltraWinToolbars.PopupMenuTool = .Item("Interfaces")
                     For Each tool As Infragistics.Win.UltraWinToolbars.ToolBase In popupInterfaceTool.Tools
-                        tool.SharedProps.Enabled = n
+                        tool.SharedProps.Enabled = enabled
                     Next
                     ' When FacilityId is below -1, Reports and Workspace.Forms are switched back
                     ' on while every other project item stays off.
-                    If _Database.Connection.FacilityId < -1 Then n = True
-                    .Item("Reports").SharedProps.Enabled = n
-                    .Item("Workspace.Forms").SharedProps.Enabled = n
+                    If _Database.Connection.FacilityId < -1 Then enabled = True
+                    .Item("Reports").SharedProps.Enabled = enabled
+                    .Item("Workspace.Forms").SharedProps.Enabled = enabled
                 End With
             Catch ex As Exception
                 Common.Message.Show(ex)
@@ -371,7 +371,7 @@ Namespace BelvaTro.Forms
             Child.Visible = False
         End Sub
         Public Function GetHelpNamespace() As String
-            Dim HelpPathandFileName As String = AppDomain.CurrentDomain.BaseDirectory.ToString + "Help\EQuIS.chm"
+            Dim HelpPathandFileName As String = AppDomain.CurrentDomain.BaseDirectory + "Help\EQuIS.chm"
 
             If File.Exists(HelpPathandFileName) Then
                 Return HelpPathandFileName
