@@ -144,11 +144,11 @@ Partial Public Class Application
                     SyreRa.Registration.Forms.Register.ShowRegister(l, Me)
                     l = Nothing
                 Case "File.MRUList"
-                    Dim lt As Infragistics.Win.UltraWinToolbars.ListTool = DirectCast(e.Tool, Infragistics.Win.UltraWinToolbars.ListTool)
+                    Dim mruList As Infragistics.Win.UltraWinToolbars.ListTool = DirectCast(e.Tool, Infragistics.Win.UltraWinToolbars.ListTool)
                     ' The MRU list also raises a click with no selected item, and that click is
                     ' ignored.
-                    If lt.SelectedItem Is Nothing = False Then _
-                        LoadWorkspace(lt.SelectedItem.Key)
+                    If mruList.SelectedItem Is Nothing = False Then _
+                        LoadWorkspace(mruList.SelectedItem.Key)
                 Case "Edit.Groups"
                     Click_Groups()
                 Case "Edit.ActionLevels"
@@ -210,9 +210,9 @@ Partial Public Class Application
                     End Select
                     rpt.Connection = _Database.Connection
 
-                    Dim rr As New SyreRa.Reports.ReportExecutable(Database.Connection, rpt)
-                    rr.Text = GetNewWorkspaceItemName(rpt.ReportInfo.DisplayName)
-                    AddWorkspaceMdiForm(rr)
+                    Dim reportForm As New SyreRa.Reports.ReportExecutable(Database.Connection, rpt)
+                    reportForm.Text = GetNewWorkspaceItemName(rpt.ReportInfo.DisplayName)
+                    AddWorkspaceMdiForm(reportForm)
 
                     Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
@@ -225,13 +225,13 @@ Partial Public Class Application
                 Case Else
                     ' code that will handle delete user reports, and any new ones built by the tools driven by the 
                     ' ReportWriter..
-                    Dim ti As Common.Reports.ReportInfo = TryCast(e.Tool.SharedProps.Tag, Common.Reports.ReportInfo)
+                    Dim info As Common.Reports.ReportInfo = TryCast(e.Tool.SharedProps.Tag, Common.Reports.ReportInfo)
                     ' Any other key counts as a report only if its tool carries a ReportInfo in
                     ' its Tag, and every other key is ignored.
-                    If ti Is Nothing = False Then
+                    If info Is Nothing = False Then
                         Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
                         ShowWorkspaceExplorer()
-                        AddWorkspaceItem(ti, Common.Data.Connection.FillModes.Report)
+                        AddWorkspaceItem(info, Common.Data.Connection.FillModes.Report)
                         Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
                     End If
             End Select
