@@ -95,7 +95,7 @@ Namespace BelvaTro.Forms
                 success = _Login.Connect(_LoginForm.DefaultFacility.Connection, _LoginForm.DefaultFacility.DatabaseName)
 
                 If success Then
-                    LoginForm_Open(_LoginForm.DefaultFacility.DatabaseName, CType(_LoginForm.DefaultFacility.FacilityID, Integer))
+                    LoginForm_Open(_LoginForm.DefaultFacility.DatabaseName, _LoginForm.DefaultFacility.FacilityID)
                     Return True
                 End If
             End If
@@ -203,7 +203,6 @@ Namespace BelvaTro.Forms
             If Not showExplorer Then Return False
 
             Dim saveDialog As New System.Windows.Forms.SaveFileDialog
-            Dim forceQuery As Integer = 0
 
             Try
                 With saveDialog
@@ -376,7 +375,7 @@ Namespace BelvaTro.Forms
             End Try
         End Sub
 
-        Private Sub _GroupRemoving(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.CancelableGroupEventArgs) Handles WorkspaceExplorer.GroupRemoving
+        Private Sub WorkspaceExplorer_GroupRemoving(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.CancelableGroupEventArgs) Handles WorkspaceExplorer.GroupRemoving
             For Each item As UltraExplorerBarItem In e.Group.Items
                 ' Each item has its own Try, so one failure doesn't stop the rest of the group
                 ' from being cleaned up.
