@@ -134,12 +134,12 @@ Namespace BelvaTro.Forms
                         End If
 
                     Case "class", "map", "xtab"
-                        Dim Result As SyreRa.Common.Reports.ReportData = New SyreRa.Common.Reports.ReportData(Database.Connection)
+                        Dim rd As SyreRa.Common.Reports.ReportData = New SyreRa.Common.Reports.ReportData(Database.Connection)
                         Dim Report As Object = Nothing
                         If _reportType = "xtab" Then
                             Report = New CrosstabReport()
                         Else
-                            Report = Result.GetExecutableReport(reportInfo)
+                            Report = rd.GetExecutableReport(reportInfo)
                         End If
 
                         ' A report service wraps the user report, which is unwrapped before the
@@ -154,7 +154,7 @@ Namespace BelvaTro.Forms
                             _report.Connection = Database.Connection
                             If _report.ReportInfo Is Nothing Then _report.ReportInfo = reportInfo
 
-                            Dim Params As SyreRa.Common.Reports.ParameterCollection = Result.GetReportParameters(reportInfo)
+                            Dim Params As SyreRa.Common.Reports.ParameterCollection = rd.GetReportParameters(reportInfo)
                             ' Parameters stored for the report win; only when there are none are
                             ' the report's own defaults evaluated.
                             If Not Params Is Nothing AndAlso Params.Count > 0 Then
@@ -441,14 +441,14 @@ Namespace BelvaTro.Forms
                     Dim t As DataTable = _Workspace.Tables(i)
                     If t.Constraints.Count > 0 Then t.Constraints.Clear()
 
-                    Dim ftabs As Infragistics.Win.UltraWinTabbedMdi.MdiTab = tabbedMdiManager.TabFromKey(t.TableName)
-                    If Not ftabs Is Nothing Then ftabs.Dispose()
+                    Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = tabbedMdiManager.TabFromKey(t.TableName)
+                    If Not tab Is Nothing Then tab.Dispose()
 
-                    Dim fitem As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = _
+                    Dim item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = _
                         WorkspaceExplorer.GetItemByKey(t.TableName)
-                    If Not fitem Is Nothing Then
-                        fitem.Group.Items.Remove(fitem)
-                        fitem.Dispose()
+                    If Not item Is Nothing Then
+                        item.Group.Items.Remove(item)
+                        item.Dispose()
                     End If
                 Next
 
@@ -461,15 +461,15 @@ Namespace BelvaTro.Forms
                             ' backwards to keep the remaining indices valid.
                             For i As Integer = .Items.Count - 1 To 0 Step -1
 
-                                Dim ftabs As Infragistics.Win.UltraWinTabbedMdi.MdiTab = tabbedMdiManager.TabFromKey(.Items(i).Text)
-                                If Not ftabs Is Nothing Then ftabs.Dispose()
+                                Dim tab As Infragistics.Win.UltraWinTabbedMdi.MdiTab = tabbedMdiManager.TabFromKey(.Items(i).Text)
+                                If Not tab Is Nothing Then tab.Dispose()
 
-                                Dim fitem As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = _
+                                Dim item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = _
                                     WorkspaceExplorer.GetItemByKey(.Items(i).Text)
 
-                                If Not fitem Is Nothing Then
-                                    fitem.Group.Items.Remove(fitem)
-                                    fitem.Dispose()
+                                If Not item Is Nothing Then
+                                    item.Group.Items.Remove(item)
+                                    item.Dispose()
                                 End If
                             Next
                         End If
@@ -577,25 +577,25 @@ Namespace BelvaTro.Forms
                 Dim favoritesTool As PopupMenuTool = _
                     DirectCast(toolbarManager.Tools("Favorites"), PopupMenuTool)
 
-                Dim _rr As ReportInfo
+                Dim info As ReportInfo
                 For i = 0 To favoritesTool.Tools.Count - 1
                     If TypeOf favoritesTool.Tools(i) Is ButtonTool Then
-                        Dim b As ToolBase = favoritesTool.Tools(i)
+                        Dim tool As ToolBase = favoritesTool.Tools(i)
 
                         ' Buttons whose key is already stored are skipped; submenus go through
                         ' AddTool, which returns the next free index.
-                        If Not ToolExists(b.Key) Then
-                            _rr = DirectCast(favoritesTool.Tools(i).SharedProps.Tag, ReportInfo)
-                            SaveToSettings(b.SharedProps.Caption, _rr.Name, b.GetType().Name, _
+                        If Not ToolExists(tool.Key) Then
+                            info = DirectCast(favoritesTool.Tools(i).SharedProps.Tag, ReportInfo)
+                            SaveToSettings(tool.SharedProps.Caption, info.Name, tool.GetType().Name, _
                                             favoritesTool.Key, count)
-                            _CurrentUser.SetValue("Favorite_Id_" & count, Convert.ToString(_rr.Id))
-                            _CurrentUser.SetValue("Favorite_Type_" & count, _rr.ReportType)
-                            _CurrentUser.SetValue("Favorite_Assembly_" & count, _rr.AssemblyName)
-                            _CurrentUser.SetValue("Favorite_ObjectName_" & count, _rr.ObjectName)
+                            _CurrentUser.SetValue("Favorite_Id_" & count, Convert.ToString(info.Id))
+                            _CurrentUser.SetValue("Favorite_Type_" & count, info.ReportType)
+                            _CurrentUser.SetValue("Favorite_Assembly_" & count, info.AssemblyName)
+                            _CurrentUser.SetValue("Favorite_ObjectName_" & count, info.ObjectName)
 
                             count += 1
                         End If
-                        b = Nothing
+                        tool = Nothing
                     Else
                         count = AddTool(DirectCast(favoritesTool.Tools(i), PopupMenuTool), count, favoritesTool)
                     End If
@@ -611,7 +611,7 @@ Namespace BelvaTro.Forms
             Try
                 ' Any failure reading the stored favourites is logged, and the key is treated as
                 ' not stored.
-                Dim favoriteCount As Object = Convert.ToInt32(_CurrentUser.GetValue("Favorite_Total"))
+                Dim favoriteCount As Integer = Convert.ToInt32(_CurrentUser.GetValue("Favorite_Total"))
                 For i = 0 To favoriteCount - 1
                     If _CurrentUser.GetValue("Favorite_Key_" + CStr(i)) = key Then
                         Return True
