@@ -20,7 +20,7 @@ Public Class AveragesAnnualReport
     ''' </summary>
     Protected Overrides Function GetReportInfo() As SyreRa.Common.Reports.ReportInfo
         Return New SyreRa.Common.Reports.ReportInfo( _
-                CType(Me.LakeAnalysis, SyreRa.Common.Reports.IReport).ReportInfo.Id, _
+                Me.LakeAnalysis.ReportInfo.Id, _
                 Me.GetType.Name, _
                 "class", _
                 String.Empty, _
@@ -40,10 +40,10 @@ Public Class AveragesAnnualReport
     ''' </summary>
     Public Overrides Property Parameters() As SyreRa.Common.Reports.ParameterCollection
         Get
-            Return CType(Me.LakeAnalysis, SyreRa.Common.Reports.IReport).Parameters
+            Return Me.LakeAnalysis.Parameters
         End Get
         Set(ByVal value As SyreRa.Common.Reports.ParameterCollection)
-            CType(Me.LakeAnalysis, SyreRa.Common.Reports.IReport).Parameters = value
+            Me.LakeAnalysis.Parameters = value
         End Set
     End Property
 End Class

@@ -147,8 +147,7 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
     End Property
 
     Protected Overridable Function GetReportInfo() As ReportInfo
-        Dim p_reportInfo As New ReportInfo(-1, Me.GetType.Name, "class", String.Empty, -1, Reflection.Assembly.GetExecutingAssembly.GetName.Name & "," & Me.GetType.FullName, DirectCast(Me.GetType().GetCustomAttributes(False)(0), System.ComponentModel.DescriptionAttribute).Description)
-        Return p_reportInfo
+        Return New ReportInfo(-1, Me.GetType.Name, "class", String.Empty, -1, Reflection.Assembly.GetExecutingAssembly.GetName.Name & "," & Me.GetType.FullName, DirectCast(Me.GetType().GetCustomAttributes(False)(0), System.ComponentModel.DescriptionAttribute).Description)
     End Function
 
     Public ReadOnly Property DataTable() As DataTable Implements Common.Reports.IGridReport.DataTable
@@ -958,7 +957,7 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
             CopyValuesToList(m_results, "analyte_name", CopyMode.Distinct)
 
         For iter As Integer = 0 To distinct_analytes.Count - 1
-            Dim analyte_name As String = distinct_analytes(iter).ToString
+            Dim analyte_name As String = distinct_analytes(iter)
 
             ''separate these results by the analyte
             Dim observations() As DataRow = m_results.Select(String.Format("analyte_name='{0}'", analyte_name.Replace("'", "''")))

@@ -184,7 +184,7 @@ Public NotInheritable Class SampleReport
                     Return
                 End If
                 Dim s As Syncfusion.XlsIO.IWorksheet = w.Worksheets(0)
-                CType(s, Syncfusion.XlsIO.ITabSheet).Name = "Report"
+                s.Name = "Report"
                 Dim ws As Syncfusion.XlsIO.IWorksheet = s
 
                 ' OutputGrid
