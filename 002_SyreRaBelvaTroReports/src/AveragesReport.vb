@@ -357,7 +357,7 @@ Imports SyreRa.Common.Data
         tab.ColumnHeadersTable.Rows.Add(New Object() {"analyte_name", "Analyte", "Asc", "Default"})
         tab.ColumnHeadersTable.Rows.Add(New Object() {"result_unit", "Unit", "Asc", "Default"})
         tab.TabbedDataTable.Rows.Add(New Object() {"average", "Result (Avg)", String.Empty, String.Empty, String.Empty})
-        tab.TabbedDataMode = 0
+        tab.TabbedDataMode = SyreRa.Reports.Crosstab.TabbedDataModes.Separate
         tab.Go()
 
         ' Without layers an empty layer column is put at position 0 so the data columns still

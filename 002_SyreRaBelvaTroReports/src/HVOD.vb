@@ -649,14 +649,14 @@ Public Class HVOD
 				endDate = CDate(row("analysis_end")).Date.ToString("d")
 
 				' Codes 1 and 2 match analyteTypes.Temperature and analyteTypes.DOmg.
-				analyteType = 1
+				analyteType = analyteTypes.Temperature
 				myFilter = String.Format("analyte_type={0}", analyteType)
 				hvodRows = srcData.Select(filterYears & " AND " & myFilter)
 				' With no temperature rows the average is 0, and that 0 enters the all-year
 				' temperature average.
 				tempAvg = myAvgValue(hvodRows, "result_value")
 
-				analyteType = 2
+				analyteType = analyteTypes.DOmg
 				myFilter = String.Format("analyte_type={0}", analyteType)
 				hvodRows = srcData.Select(filterYears & " AND " & myFilter)
 

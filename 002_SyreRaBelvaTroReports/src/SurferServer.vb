@@ -637,7 +637,7 @@ Public Class SurferServer
             Dim sfVer As String = sfApp.Version
             If Not sfVer.StartsWith("9") Then
                 Dim msg As String = "Warning: This export has been tested against Surfer 9. Please contact <support@company.example> if you experience compatibility issues."
-                SyreRa.Common.Message.Show(msg, CType(0, SyreRa.Common.Message.Type), "", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxDefaultButton.Button1)
+                SyreRa.Common.Message.Show(msg, SyreRa.Common.Message.Type.Information, "", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxDefaultButton.Button1)
             End If
 
 
