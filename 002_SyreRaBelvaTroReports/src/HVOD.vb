@@ -470,7 +470,7 @@ Public Class HVOD
 		Dim y As Object
 
 		srcData = m_results
-		lastColIdx = 5
+		lastColIdx = colAnalHvodStd
 		rowIdx = 1
 
 		' Title
@@ -533,47 +533,47 @@ Public Class HVOD
 		rowIdx += 2
 
 		' Column header
-		rng = p_wkd.Range(rowIdx, 1)
+		rng = p_wkd.Range(rowIdx, colAnalPeriod)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Analysis"
-		rng = p_wkd.Range(rowIdx, 2)
+		rng = p_wkd.Range(rowIdx, colAnalYr)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Analysis"
-		rng = p_wkd.Range(rowIdx, 3)
+		rng = p_wkd.Range(rowIdx, colAnalTemp)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Average"
-		rng = p_wkd.Range(rowIdx, 4)
+		rng = p_wkd.Range(rowIdx, colAnalHvod)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Observed DO"
-		rng = p_wkd.Range(rowIdx, 5)
+		rng = p_wkd.Range(rowIdx, colAnalHvodStd)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Observed Rate"
 
 		rowIdx += 1
-		rng = p_wkd.Range(rowIdx, 1)
+		rng = p_wkd.Range(rowIdx, colAnalPeriod)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Period"
-		rng = p_wkd.Range(rowIdx, 2)
+		rng = p_wkd.Range(rowIdx, colAnalYr)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Year"
-		rng = p_wkd.Range(rowIdx, 3)
+		rng = p_wkd.Range(rowIdx, colAnalTemp)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Temperature"
-		rng = p_wkd.Range(rowIdx, 4)
+		rng = p_wkd.Range(rowIdx, colAnalHvod)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "Depletion Rate"
 
 		tempUnit = myResultUnits(analyteTypes.Temperature)
-		rng = p_wkd.Range(rowIdx, 5)
+		rng = p_wkd.Range(rowIdx, colAnalHvodStd)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		yearList = selectDistinctValues("analysis_year")
@@ -586,33 +586,33 @@ Public Class HVOD
 		' averages cell rather than a fixed number.
 		timeSeriesRange = String.Format("={0}&TEXT({1},{2})&{3}", _
 				"""Corrected to """, _
-				SyreRa.Common.Utilities.String.GetExcelColumnName(3) & CStr(i), _
+				SyreRa.Common.Utilities.String.GetExcelColumnName(colAnalTemp) & CStr(i), _
 				"""##.##""", _
 				""" " & tempUnit & """")
 		rng.Value = timeSeriesRange
 
 		rowIdx += 1
 
-		rng = p_wkd.Range(rowIdx, 1)
+		rng = p_wkd.Range(rowIdx, colAnalPeriod)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "(days)"
-		rng = p_wkd.Range(rowIdx, 2)
+		rng = p_wkd.Range(rowIdx, colAnalYr)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "(yr)"
-		rng = p_wkd.Range(rowIdx, 3)
+		rng = p_wkd.Range(rowIdx, colAnalTemp)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "(" & tempUnit & ")"
 
 		rateUnit = myResultUnits(analyteTypes.HVOD)
-		rng = p_wkd.Range(rowIdx, 4)
+		rng = p_wkd.Range(rowIdx, colAnalHvod)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "(" & rateUnit & ")"
 
-		rng = p_wkd.Range(rowIdx, 5)
+		rng = p_wkd.Range(rowIdx, colAnalHvodStd)
 		rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 		rng.CellStyle.Font.Bold = True
 		rng.Text = "(" & rateUnit & ")"
@@ -700,23 +700,23 @@ Public Class HVOD
 		' before buildChartHVOD.
 		m_rowStart = rowIdx
 		For Each row In dt.Rows
-			rng = p_wkd.Range(rowIdx, 1)
+			rng = p_wkd.Range(rowIdx, colAnalPeriod)
 			rng.Text = CStr(row.Item("analysis_period"))
 
-			rng = p_wkd.Range(rowIdx, 2)
+			rng = p_wkd.Range(rowIdx, colAnalYr)
 			rng.Value = CStr(row.Item("analysis_year"))
 
-			rng = p_wkd.Range(rowIdx, 3)
+			rng = p_wkd.Range(rowIdx, colAnalTemp)
 			rng.NumberFormat = "##.##"
 			analYear = CDbl(row.Item("avg_temp"))
 			rng.Value = CStr(analYear)
 
-			rng = p_wkd.Range(rowIdx, 4)
+			rng = p_wkd.Range(rowIdx, colAnalHvod)
 			rng.NumberFormat = "##.##"
 			hvodRateAvg = CDbl(row.Item("hvod_rate"))
 			rng.Value = CStr(hvodRateAvg)
 
-			rng = p_wkd.Range(rowIdx, 5)
+			rng = p_wkd.Range(rowIdx, colAnalHvodStd)
 			rng.NumberFormat = "##.##"
 			' Corrects each year's rate to the all-year average temperature with a factor of
 			' 1.0718 per degree of difference. Here analYear holds that year's avg_temp. Example:
@@ -741,20 +741,20 @@ Public Class HVOD
 
 			rowIdx += 2
 
-			rng = p_wkd.Range(rowIdx, 1)
+			rng = p_wkd.Range(rowIdx, colAnalPeriod)
 			rng.HorizontalAlignment = ExcelHAlign.HAlignCenter
 			rng.CellStyle.Font.Bold = True
 			rng.Text = "Averages"
 
-			rng = p_wkd.Range(rowIdx, 3)
+			rng = p_wkd.Range(rowIdx, colAnalTemp)
 			rng.NumberFormat = "##.##"
 			rng.Value = CStr(dt.Rows(0).Item("_allTempAvg"))
 
-			rng = p_wkd.Range(rowIdx, 4)
+			rng = p_wkd.Range(rowIdx, colAnalHvod)
 			rng.NumberFormat = "##.##"
 			rng.Value = CStr(dt.Rows(0).Item("_allHvodAvg"))
 
-			rng = p_wkd.Range(rowIdx, 5)
+			rng = p_wkd.Range(rowIdx, colAnalHvodStd)
 			rng.NumberFormat = "##.##"
 			rng.Value = CStr(dt.Rows(0).Item("_allHvodStdAvg"))
 
@@ -766,11 +766,11 @@ Public Class HVOD
 
 		' A failure while sizing columns is ignored, so the report is still produced.
 		Try
-			p_wkd.SetColumnWidth(1, 20)
-			p_wkd.SetColumnWidth(2, 10)
-			p_wkd.SetColumnWidth(3, 12)
-			p_wkd.SetColumnWidth(4, 14)
-			p_wkd.SetColumnWidth(5, 20)
+			p_wkd.SetColumnWidth(colAnalPeriod, 20)
+			p_wkd.SetColumnWidth(colAnalYr, 10)
+			p_wkd.SetColumnWidth(colAnalTemp, 12)
+			p_wkd.SetColumnWidth(colAnalHvod, 14)
+			p_wkd.SetColumnWidth(colAnalHvodStd, 20)
 		Catch
 		End Try
 	End Sub
@@ -828,13 +828,13 @@ Public Class HVOD
 		oSerie.Name = "HVOD (obs)"
 		rng = p_wkd.Range(iBeg, 1, iRow, 1)
 
-		oSerie.CategoryLabels = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(2)))
+		oSerie.CategoryLabels = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(colAnalYr)))
 		' Keeps the year labels at the bottom of the plot even if values run negative.
 		p_wkc.PrimaryCategoryAxis.TickLabelPosition = ExcelTickLabelPosition.TickLabelPosition_Low
 
 		' Values from Provisional Rate
 		rng = p_wkd.Range(iBeg, 3, iRow, 3)
-		oSerie.Values = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(4)))
+		oSerie.Values = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(colAnalHvod)))
 
 		theTrix = oSerie.TrendLines.Add(ExcelTrendLineType.Linear)
 		theTrix.DisplayEquation = True
@@ -846,9 +846,9 @@ Public Class HVOD
 		oSerie.Name = "HVOD (std)"
 		rng = p_wkd.Range(iBeg, 1, iRow, 1)
 
-		oSerie.CategoryLabels = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(2)))
+		oSerie.CategoryLabels = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(colAnalYr)))
 		rng = p_wkd.Range(iBeg, 3, iRow, 3)
-		oSerie.Values = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(5)))
+		oSerie.Values = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(colAnalHvodStd)))
 
 		theTrix = oSerie.TrendLines.Add(ExcelTrendLineType.Linear)
 		theTrix.DisplayEquation = True
