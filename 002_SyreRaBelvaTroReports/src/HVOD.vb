@@ -187,18 +187,18 @@ Public Class HVOD
 	End Function
 
 	Private Sub setMyDateBound(ByRef p_dateParam As DateParameter, ByVal p_dateSel As String)
-		Dim upperDate As Boolean
+		Dim keepDefault As Boolean
 
 		' Only "MIN" or "MAX" (any case) reach the database, and they are spliced in as the SQL
 		' aggregate name. Any other value leaves the parameter's default untouched.
 		Select Case p_dateSel.ToUpper()
 			Case "MIN", "MAX"
-				upperDate = 0
+				keepDefault = False
 			Case Else
-				upperDate = 1
+				keepDefault = True
 		End Select
 
-		If upperDate Then
+		If keepDefault Then
 		Else
 			Dim facilityID As String = CStr(Connection.FacilityId)
 			' COALESCE falls back to the current date when the facility has no results at all.
@@ -224,9 +224,9 @@ Public Class HVOD
 			' Puts the dates in order before the query. A value that is not a date makes CDate
 			' throw, and Execute reports that as the message.
 			If stDate > enDate Then
-				Dim tempo As Object = stDateP.Value
+				Dim swapValue As Object = stDateP.Value
 				stDateP.Value = enDateP.Value
-				enDateP.Value = tempo
+				enDateP.Value = swapValue
 			End If
 		End If
 	End Sub
@@ -406,24 +406,24 @@ Public Class HVOD
 		param.DisplayType = Parameter.DisplayTypes.DualListBox
 		m_parameters.Add(param)
 
-		Dim param3 As DateParameter = New DateParameter("@start_date", "Date Range\Start:", String.Empty, CStr(Date.Now.AddYears(-1)), String.Empty)
+		Dim startDateParam As DateParameter = New DateParameter("@start_date", "Date Range\Start:", String.Empty, CStr(Date.Now.AddYears(-1)), String.Empty)
 		' Replaces the one-year-back default with the earliest result date. The end date below
 		' gets the latest date.
-		setMyDateBound(param3, "MIN")
-		m_parameters.Add(param3)
+		setMyDateBound(startDateParam, "MIN")
+		m_parameters.Add(startDateParam)
 
 		Dim startDate As Date
 		Dim sYear As Integer
 		Try
-			Date.TryParse(CStr(param3.Value), startDate)
+			Date.TryParse(CStr(startDateParam.Value), startDate)
 			sYear = startDate.Year
 		Catch ex As Exception
 			sYear = Date.Now.Year - 1
 		End Try
 
-		Dim param2 As DateParameter = New DateParameter("@end_date", "Date Range\End:", String.Empty, CStr(Date.Now), String.Empty)
-		setMyDateBound(param2, "MAX")
-		m_parameters.Add(param2)
+		Dim endDateParam As DateParameter = New DateParameter("@end_date", "Date Range\End:", String.Empty, CStr(Date.Now), String.Empty)
+		setMyDateBound(endDateParam, "MAX")
+		m_parameters.Add(endDateParam)
 
 		' Only the month and day are used. The year of the stored start of summer is ignored.
 		Dim sosDate As DateTime = mySoSDate()
@@ -450,7 +450,7 @@ Public Class HVOD
 		Dim i As Integer
 		Dim startDate As String
 		Dim endDate As String
-		Dim analYear As Double
+		Dim yearTempAvg As Double
 		Dim hvodRateAvg As Double
 		Dim hvodRateStdAvg As Double
 		Dim tempAvg As Double
@@ -708,8 +708,8 @@ Public Class HVOD
 
 			rng = p_wkd.Range(rowIdx, colAnalTemp)
 			rng.NumberFormat = "##.##"
-			analYear = CDbl(row.Item("avg_temp"))
-			rng.Value = CStr(analYear)
+			yearTempAvg = CDbl(row.Item("avg_temp"))
+			rng.Value = CStr(yearTempAvg)
 
 			rng = p_wkd.Range(rowIdx, colAnalHvod)
 			rng.NumberFormat = "##.##"
@@ -719,10 +719,10 @@ Public Class HVOD
 			rng = p_wkd.Range(rowIdx, colAnalHvodStd)
 			rng.NumberFormat = "##.##"
 			' Corrects each year's rate to the all-year average temperature with a factor of
-			' 1.0718 per degree of difference. Here analYear holds that year's avg_temp. Example:
+			' 1.0718 per degree of difference. Here yearTempAvg holds that year's avg_temp. Example:
 			' average 8, year 6, so 1.0718^2 ≈ 1.149, and a rate of 0.050 becomes about 0.057.
 			' Years colder than average are scaled up and warmer years are scaled down.
-			hvodRateStdAvg = hvodRateAvg * ((1.0718) ^ (tempAvgAll - analYear))
+			hvodRateStdAvg = hvodRateAvg * ((1.0718) ^ (tempAvgAll - yearTempAvg))
 			rng.Value = CStr(hvodRateStdAvg)
 
 			row.Item("hvod_rate_std") = hvodRateStdAvg
@@ -792,7 +792,7 @@ Public Class HVOD
 		Dim eqStnd As String
 		Dim oSerie As IChartSerie
 		Dim rng As IRange
-		Dim theTrix As IChartTrendLine
+		Dim trendLine As IChartTrendLine
 
 		If Not myResultsExist(dt) Then Return
 
@@ -836,10 +836,10 @@ Public Class HVOD
 		rng = p_wkd.Range(iBeg, 3, iRow, 3)
 		oSerie.Values = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(colAnalHvod)))
 
-		theTrix = oSerie.TrendLines.Add(ExcelTrendLineType.Linear)
-		theTrix.DisplayEquation = True
-		theTrix.DisplayRSquared = True
-		theTrix.Name = "HVOD Regression (obs)"
+		trendLine = oSerie.TrendLines.Add(ExcelTrendLineType.Linear)
+		trendLine.DisplayEquation = True
+		trendLine.DisplayRSquared = True
+		trendLine.Name = "HVOD Regression (obs)"
 
 		' Standardized Rate
 		oSerie = p_wkc.Series.Add(ExcelChartType.Scatter_Markers)
@@ -850,10 +850,10 @@ Public Class HVOD
 		rng = p_wkd.Range(iBeg, 3, iRow, 3)
 		oSerie.Values = p_wkd.Range(String.Format("'{0}'!${3}{1}:${3}{2}", p_wkd.Name, iBeg, iRow, SyreRa.Common.Utilities.String.GetExcelColumnName(colAnalHvodStd)))
 
-		theTrix = oSerie.TrendLines.Add(ExcelTrendLineType.Linear)
-		theTrix.DisplayEquation = True
-		theTrix.DisplayRSquared = True
-		theTrix.Name = "HVOD Regression (std)"
+		trendLine = oSerie.TrendLines.Add(ExcelTrendLineType.Linear)
+		trendLine.DisplayEquation = True
+		trendLine.DisplayRSquared = True
+		trendLine.Name = "HVOD Regression (std)"
 
 	End Sub
 
@@ -898,7 +898,7 @@ Public Class HVOD
 			' create chart
 			myChart = myWorkbook.Charts.Add("chart")
 
-			' Create Report Woksheet
+			' Create Report Worksheet
 			myWorksheet = myWorkbook.Worksheets.Create("report")
 			' The data sheet must be built first, because the chart reads m_analysis and
 			' m_rowStart from it.
