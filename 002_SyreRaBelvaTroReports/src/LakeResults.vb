@@ -32,9 +32,9 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
     ''' Connection is assigned before InitReportParameters because that reads FacilityId and caches
     ''' it in m_fid for every query.
     ''' </summary>
-    Public Sub New(ByVal m_connection As Connection)
+    Public Sub New(ByVal connection As Connection)
         Me.New()
-        If Me.m_connection Is Nothing Then Me.m_connection = m_connection
+        If Me.m_connection Is Nothing Then Me.m_connection = connection
         If m_parameters Is Nothing Then InitReportParameters()
     End Sub
 
@@ -363,7 +363,7 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         If cas_rn_from_groups.Count > 0 Then cas_rn_from_groups.Clear()
         If cas_rn_list.Count > 0 Then cas_rn_list.Clear()
 
-        'transform the value list into a string delimated list
+        'transform the value list into a string delimited list
         analytes = ListToCommaValues(p_list)
 
         Return analytes
@@ -409,10 +409,10 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
                                               "gm.status_flag='A'", values, m_fid)
             Connection.Fill(ds, "sys_loc_code", sql)
         End If
-        Dim cas_rn_from_groups As New List(Of String)
-        Dim cas_ds As DataTable = ds.Tables("sys_loc_code")
-        If Not IsNothing(cas_ds) AndAlso cas_ds.Rows.Count > 0 Then
-            cas_rn_from_groups = CopyValuesToList(cas_ds, "sys_loc_code", CopyMode.All)
+        Dim locations_from_groups As New List(Of String)
+        Dim group_ds As DataTable = ds.Tables("sys_loc_code")
+        If Not IsNothing(group_ds) AndAlso group_ds.Rows.Count > 0 Then
+            locations_from_groups = CopyValuesToList(group_ds, "sys_loc_code", CopyMode.All)
         End If
 
         If Not String.IsNullOrEmpty(locations) Then
@@ -435,16 +435,16 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
         End If
 
         Dim p_list As New List(Of String)
-        For Each Line_Item In cas_rn_from_groups.Distinct
-            If Not p_list.Contains(Line_Item) Then p_list.Add(Line_Item)
+        For Each item In locations_from_groups.Distinct
+            If Not p_list.Contains(item) Then p_list.Add(item)
         Next
-        For Each Line_Item In sys_loc_list.Distinct
-            If Not p_list.Contains(Line_Item) Then p_list.Add(Line_Item)
+        For Each item In sys_loc_list.Distinct
+            If Not p_list.Contains(item) Then p_list.Add(item)
         Next
-        If cas_rn_from_groups.Count > 0 Then cas_rn_from_groups.Clear()
+        If locations_from_groups.Count > 0 Then locations_from_groups.Clear()
         If sys_loc_list.Count > 0 Then sys_loc_list.Clear()
 
-        'transform the value list into a string delimated list
+        'transform the value list into a string delimited list
         locations = ListToCommaValues(p_list)
 
         Return locations
@@ -980,7 +980,7 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
                     Return False
                 End If
 
-                ''perform unit converstion
+                ''perform unit conversion
                 For Each observation In observations
                     Dim orig_unit As String = observation.Item("result_unit").ToString
                     Dim result_value As String = observation.Item("result_value").ToString
