@@ -211,27 +211,27 @@ Imports SyreRa.Common.Data
         Dim colname As String
         Dim endcolname As String
         Dim crit As String
-        Dim DistinctTable As DataTable
+        Dim sourceTable As DataTable
         Dim data As DataView
-        Dim DistinctDataSource As String
+        Dim valueColumn As String
 
         ' For 12 months the function first calls itself with 1 to build monthly averages, then
         ' averages those monthly values into each year. Each month then weighs the same however
         ' many samples it holds. The monthly rows are read through start_date, end_date and
         ' average instead of the raw result columns.
         If (numberOfMonths = 12) Then 'Annual Average
-            DistinctTable = createAveragesTable(analysis, 1)
+            sourceTable = createAveragesTable(analysis, 1)
             colname = "start_date"
             endcolname = "end_date"
-            DistinctDataSource = "average"
+            valueColumn = "average"
         Else
-            DistinctTable = analysis
+            sourceTable = analysis
             colname = "result_date"
             endcolname = "result_date"
-            DistinctDataSource = "result_value"
+            valueColumn = "result_value"
         End If
 
-        data = New DataView(DistinctTable, String.Empty, String.Format("{0} ASC", colname), DataViewRowState.CurrentRows)
+        data = New DataView(sourceTable, String.Empty, String.Format("{0} ASC", colname), DataViewRowState.CurrentRows)
 
         ' This needs at least one row in the sorted view. computeAverages returns before this
         ' point when the analysis has no rows.
@@ -313,18 +313,18 @@ Imports SyreRa.Common.Data
                             If analytedata.Count > 0 Then
                                 Dim count As Integer = 0
                                 For Each val As DataRowView In analytedata
-                                    Dim resultvalue As Double = val.Item(DistinctDataSource)
-                                    Dim fu As String = val.Item("result_unit").ToString
-                                    Dim tu As String = averageRow.Item("result_unit").ToString
+                                    Dim resultvalue As Double = val.Item(valueColumn)
+                                    Dim fromUnit As String = val.Item("result_unit").ToString
+                                    Dim toUnit As String = averageRow.Item("result_unit").ToString
                                     ' Every value is converted to the unit of the first row found
                                     ' for the analyte, so one period average never mixes units. A
                                     ' NaN means no conversion exists; the exception ends the
                                     ' report and its text becomes the message.
                                     Dim convertedvalue As Double = m_UnitConverter.ConvertValue_ToDouble(
-                                        CStr(resultvalue), fu, tu)
+                                        CStr(resultvalue), fromUnit, toUnit)
 
                                     If Double.IsNaN(convertedvalue) Then
-                                        Throw New System.IO.InvalidDataException(String.Format("result_value: '{0}' provided in result_unit '{1}'; expecting result_unit '{2}'", resultvalue, fu, tu))
+                                        Throw New System.IO.InvalidDataException(String.Format("result_value: '{0}' provided in result_unit '{1}'; expecting result_unit '{2}'", resultvalue, fromUnit, toUnit))
                                     ElseIf (convertedvalue <> 0) Then
                                         averageRow.Item("sum") += convertedvalue
                                         count += 1
@@ -377,7 +377,7 @@ Imports SyreRa.Common.Data
     End Function
 
     Private Sub computeAverages(ByVal analysis As DataTable, ByVal numberOfMonths As Integer)
-        Dim ss As New Syncfusion.XlsIO.ExcelEngine
+        Dim engine As New Syncfusion.XlsIO.ExcelEngine
         ' The inner Catch turns any failure into the message with no output. Finally releases the
         ' engine even on the early Exit Sub paths.
         Try
@@ -394,7 +394,7 @@ Imports SyreRa.Common.Data
                 Dim averages As DataTable = crosstabAverages(avgs, True)
 
                 ' Sheet 0 becomes the report and sheet 1 a hidden copy of the raw analysis rows.
-                Dim wb As Syncfusion.XlsIO.IWorkbook = ss.Excel.Workbooks.Create(2)
+                Dim wb As Syncfusion.XlsIO.IWorkbook = engine.Excel.Workbooks.Create(2)
                 Dim maxCols As Integer = 255
                 ' The 97-2003 file format allows at most 256 columns. Only the OfficeXp export
                 ' setting raises the limit, and the workbook switches to the 2007 format when the
@@ -496,8 +496,8 @@ Imports SyreRa.Common.Data
         Finally
             ' This lets an engine holding an unsaved workbook, left by an early exit, be disposed
             ' without throwing.
-            ss.ThrowNotSavedOnDestroy = False
-            ss.Dispose()
+            engine.ThrowNotSavedOnDestroy = False
+            engine.Dispose()
         End Try
     End Sub
 
@@ -559,10 +559,10 @@ Imports SyreRa.Common.Data
         ' When the layer parameter is not empty, only layers whose lower-case name appears in it
         ' are shown. For example, "surface,hypolimnion" shows Surface and Hypolimnion. "All" is
         ' always shown.
-        Dim plvl As String = Parameters.FindParameter("layer").Value.ToString.ToLower.Trim
-        If Not String.IsNullOrEmpty(plvl) AndAlso _
+        Dim chosenLayers As String = Parameters.FindParameter("layer").Value.ToString.ToLower.Trim
+        If Not String.IsNullOrEmpty(chosenLayers) AndAlso _
            Not layer.ToLower.Equals("all") AndAlso _
-           Not plvl.Contains(layer.ToLower) Then
+           Not chosenLayers.Contains(layer.ToLower) Then
             Return row
         End If
 
