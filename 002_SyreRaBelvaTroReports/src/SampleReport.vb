@@ -115,11 +115,11 @@ Public NotInheritable Class SampleReport
     End Sub
 
     Public Sub Execute(ByVal facilityId As Integer, ByVal eBatch As Integer) Implements IUserReport.Execute
-        Dim p As New Syncfusion.XlsIO.ExcelEngine
+        Dim engine As New Syncfusion.XlsIO.ExcelEngine
         Try
             Try
-                Dim pw As ParameterCollection = Me.Parameters
-                If Not pw Is Nothing Then
+                Dim params As ParameterCollection = Me.Parameters
+                If Not params Is Nothing Then
                     Dim sdp As DateParameter = Me.Parameters.FindParameter("start_date")
                     Dim edp As DateParameter = Me.Parameters.FindParameter("end_date")
                     Dim sd As Date = sdp.Value
@@ -164,7 +164,7 @@ Public NotInheritable Class SampleReport
                 Crosstab.Go()
 
 
-                Dim w As Syncfusion.XlsIO.IWorkbook = p.Excel.Workbooks.Create(1)
+                Dim workbook As Syncfusion.XlsIO.IWorkbook = engine.Excel.Workbooks.Create(1)
                 ' 255 columns is the limit unless the exporter is set to Excel 2007. Even
                 ' then, the workbook switches to the 2007 format only when there are more than
                 ' 255 columns.
@@ -173,7 +173,7 @@ Public NotInheritable Class SampleReport
                     Case SyreRa.Common.Data.DataSetHelper.Exporter.ExcelVersions.Excel2007
                         cellLimit = 16384
                         If crosstabData.Columns.Count > 255 Then
-                            w.Version = Syncfusion.XlsIO.ExcelVersion.Excel2007
+                            workbook.Version = Syncfusion.XlsIO.ExcelVersion.Excel2007
                         End If
                 End Select
                 ' Past the limit, no file is produced and the message tells the user to narrow
@@ -183,14 +183,14 @@ Public NotInheritable Class SampleReport
                     _message = String.Format("The current report contains {0} columns (above the {1} column limit).  Please change your selections to reduce the number of columns.", crosstabData.Columns.Count, cellLimit)
                     Return
                 End If
-                Dim s As Syncfusion.XlsIO.IWorksheet = w.Worksheets(0)
-                s.Name = "Report"
-                Dim ws As Syncfusion.XlsIO.IWorksheet = s
+                Dim sheet As Syncfusion.XlsIO.IWorksheet = workbook.Worksheets(0)
+                sheet.Name = "Report"
+                Dim ws As Syncfusion.XlsIO.IWorksheet = sheet
 
                 ' OutputGrid
                 Dim row As Integer
-                row = SyreRa.Common.Forms.XlsIO.GridHeaderToWorksheet(Crosstab.Grid, s, 1, 1, False)
-                row = SyreRa.Common.Forms.XlsIO.GridRowsToWorksheet(Crosstab.Grid, s, row, 1, False, False)
+                row = SyreRa.Common.Forms.XlsIO.GridHeaderToWorksheet(Crosstab.Grid, sheet, 1, 1, False)
+                row = SyreRa.Common.Forms.XlsIO.GridRowsToWorksheet(Crosstab.Grid, sheet, row, 1, False, False)
                 Dim prevStation As String = String.Empty
                 Dim prevDate As Date = Date.MinValue
                 Dim r1 As Syncfusion.XlsIO.IRange = Nothing
@@ -237,7 +237,7 @@ Public NotInheritable Class SampleReport
                 ws = Nothing
 
                 'OutputTitle
-                r1 = s.Range(1, 1)
+                r1 = sheet.Range(1, 1)
                 r1.Text = String.Format("Sample Analytes For {0}:", Connection.SelectedFacility.Name)
                 r1.CellStyle.Font.Bold = True
                 r1.CellStyle.Font.Size = 14
@@ -246,8 +246,8 @@ Public NotInheritable Class SampleReport
                 ' stamp. That makes it unique per second.
                 Dim outputFileName As String = String.Format("{2}_{0}_{1:yyyyMMddHHmmss}.xls", _Connection.SelectedFacility.Code, Date.Now, Me.GetType.Name)
                 Dim outputStream As New System.IO.MemoryStream
-                w.SaveAs(outputStream)
-                w.Close()
+                workbook.SaveAs(outputStream)
+                workbook.Close()
                 _output = New Output(outputFileName, outputStream, "application/vnd.ms-excel")
                 _message = String.Format("Attached file ({0}) contains report file(s).", Me.Output.Name)
 
@@ -261,8 +261,8 @@ Public NotInheritable Class SampleReport
         Finally
             ' Early returns leave a created workbook unsaved. Without this setting, Dispose
             ' could throw for that workbook and hide the message already set.
-            p.ThrowNotSavedOnDestroy = False
-            p.Dispose()
+            engine.ThrowNotSavedOnDestroy = False
+            engine.Dispose()
         End Try
     End Sub
 
