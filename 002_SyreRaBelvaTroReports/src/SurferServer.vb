@@ -360,28 +360,28 @@ Public Class SurferServer
         Next
     End Sub
 
-    Private Sub UpdateBlnCache(ByVal xv As Double, ByVal yv As Double)
+    Private Sub UpdateBlnCache(ByVal x As Double, ByVal y As Double)
         ' Keeps the smallest y for each x. Since depths are negated, that is the deepest sample.
         ' With samples at x 3 at depths 2 and 8, the kept value is -8.
-        If m_blnVals.ContainsKey(xv) Then
-            Dim val As Double = m_blnVals(xv)
-            If yv < val Then
-                m_blnVals(xv) = yv
+        If m_blnVals.ContainsKey(x) Then
+            Dim val As Double = m_blnVals(x)
+            If y < val Then
+                m_blnVals(x) = y
             End If
         Else
-            m_blnVals.Add(xv, yv)
+            m_blnVals.Add(x, y)
         End If
 
-        If xv < m_blnMinX Then m_blnMinX = xv
-        If xv > m_blnMaxX Then m_blnMaxX = xv
-        If yv < m_blnMinY Then m_blnMinY = yv
-        If yv > m_blnMaxY Then m_blnMaxY = yv
+        If x < m_blnMinX Then m_blnMinX = x
+        If x > m_blnMaxX Then m_blnMaxX = x
+        If y < m_blnMinY Then m_blnMinY = y
+        If y > m_blnMaxY Then m_blnMaxY = y
     End Sub
 
     'create the DAT file we will send to Surfer
     Private Sub WriteDatFile()
         Dim row As DataRow
-        Dim xv, yv, zv As Double
+        Dim x, y, z As Double
         Dim ct As Integer = Me.Results.Rows.Count
 
         If ct = 0 Then
@@ -414,17 +414,17 @@ Public Class SurferServer
         For i As Integer = 0 To rows.Length - 1 Step 1
             row = rows(i)
 
-            xv = TryParseX(row(xCol))
-            yv = TryParseY(row(yCol))
-            zv = TryParseZ(row(zCol))
+            x = TryParseX(row(xCol))
+            y = TryParseY(row(yCol))
+            z = TryParseZ(row(zCol))
 
-            If zv > maxF Then maxF = zv
-            If zv < minF Then minF = zv
+            If z > maxF Then maxF = z
+            If z < minF Then minF = z
 
             ' NaN comparisons are false, so a NaN z never shifts minF/maxF. Any row with a NaN
             ' coordinate is left out of the file.
-            If Double.IsNaN(xv) OrElse Double.IsNaN(yv) OrElse Double.IsNaN(zv) Then Continue For
-            fs.WriteLine(xv & "," & yv & "," & zv)
+            If Double.IsNaN(x) OrElse Double.IsNaN(y) OrElse Double.IsNaN(z) Then Continue For
+            fs.WriteLine(x & "," & y & "," & z)
         Next
 
         ' zMin/zMax only move inward to the data range. With zMin 0, zMax 50 and data spanning 3
@@ -760,9 +760,8 @@ Public Class SurferServer
                 lvlMap.LabelFont.Color = CType(128, Surfer.srfColor)
                 For i As Integer = 1 To maxLvl Step 1
                     ' The line colour ramps from black to a blue of 155 across the levels.
-                    Dim g As Integer = (155 * (i - 1)) / (maxLvl - 1)
-                    Dim ptb As Integer = 0 + g
-                    lvls(i).Line.ForeColor = RGB(0, 0, ptb)
+                    Dim blue As Integer = (155 * (i - 1)) / (maxLvl - 1)
+                    lvls(i).Line.ForeColor = RGB(0, 0, blue)
                 Next
                 c.BackgroundFill.Pattern = "Solid"
                 c.BackGroundFill.ForeColor = RGB(255, 255, 191)
