@@ -219,15 +219,15 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
 
         Select Case givenMode
             Case CopyMode.Distinct
-                For Each p_row As DataRow In givenRows
-                    content_var = p_row(columnName).ToString
+                For Each row As DataRow In givenRows
+                    content_var = row(columnName).ToString
                     If Not content_vars.Contains(content_var) Then
                         content_vars.Add(content_var)
                     End If
                 Next
             Case CopyMode.All
-                For Each p_row As DataRow In givenRows
-                    content_var = p_row(columnName).ToString
+                For Each row As DataRow In givenRows
+                    content_var = row(columnName).ToString
                     content_vars.Add(content_var)
                 Next
         End Select
@@ -245,16 +245,16 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
     ''' </summary>
     Private Function ListToCommaValues(ByRef p_list As List(Of String)) As String
         If (IsNothing(p_list)) OrElse (p_list.Count < 1) Then Return Nothing
-        Dim p_sb As New System.Text.StringBuilder
-        Dim p_idx, p_last As Integer
-        p_idx = 0
-        p_last = p_list.Count - 1
-        For Each p_item As String In p_list
-            p_sb.Append("'" & p_item.Replace("'", "''") & "'")
-            If p_idx < p_last Then p_sb.Append(", ")
-            p_idx += 1
+        Dim sb As New System.Text.StringBuilder
+        Dim idx, last As Integer
+        idx = 0
+        last = p_list.Count - 1
+        For Each item As String In p_list
+            sb.Append("'" & item.Replace("'", "''") & "'")
+            If idx < last Then sb.Append(", ")
+            idx += 1
         Next
-        Return p_sb.ToString
+        Return sb.ToString
     End Function
 
     ''' <summary>
@@ -542,10 +542,10 @@ Public Class LakeResults : Implements Common.Reports.IUserReport, Common.Reports
     Private Function fetchParams(ByRef p_paramNames() As String) As ParameterCollection
         Dim params As New ParameterCollection
 
-        For Each p_paramName As String In p_paramNames
-            Dim p_param As Parameter = Parameters.FindParameter(p_paramName)
-            If p_param Is Nothing Then Return Nothing
-            params.Add(p_param)
+        For Each paramName As String In p_paramNames
+            Dim param As Parameter = Parameters.FindParameter(paramName)
+            If param Is Nothing Then Return Nothing
+            params.Add(param)
         Next
 
         Return params
