@@ -1,4 +1,4 @@
-' Auto-update at start (job P1), driven through AutoUpdate's own members against the WebDAV
+' Auto-update at start, driven through AutoUpdate's own members against the WebDAV
 ' stand-in on 127.0.0.1.
 Public Class AutoUpdateTests
     Implements IDisposable

@@ -7,7 +7,7 @@ Imports App.Tests.MainWindowHarness
 Imports EventData = SyreRa.BelvaTro.Forms.EventData
 Imports DOCalculator = SyreRa.BelvaTro.Forms.DOCalculator
 
-' The event data form's jobs (issue 5, E1-E10), driven through the form's own handlers on a lake
+' The event data form's jobs, driven through the form's own handlers on a lake
 ' made for the run.
 Public Class EventDataTests
     Implements IDisposable

@@ -5,7 +5,7 @@ Imports SyreRa.Reports
 Imports App.Tests.MainWindowHarness
 Imports MainWindow = SyreRa.BelvaTro.Forms.Application
 
-' The main window's jobs (issue 3 and W1-W11), each driven through the window's own handlers behind
+' The main window's jobs, each driven through the window's own handlers behind
 ' the licence check.
 Public Class MainWindowTests
     Implements IDisposable

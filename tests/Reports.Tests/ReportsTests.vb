@@ -2,7 +2,7 @@ Imports NPOI.SS.UserModel
 Imports SyreRa.BelvaTro.Reports
 Imports SyreRa.Common.Data
 
-' The reports of the Reports tools (jobs R1-R7), each run through its own code on the results of
+' The reports of the Reports tools, each run through its own code on the results of
 ' ReportsData.sql in the test database.
 Public Class ReportsTests
 
